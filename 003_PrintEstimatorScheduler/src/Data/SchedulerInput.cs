@@ -1,0 +1,78 @@
+using System;
+using System.Xml;
+using System.Xml.Serialization;
+using ReSource;
+
+namespace PrintEstimatorScheduler.Data
+{
+    public partial class SchedulerInput : ReSourceObject
+    {
+        public string TaskOrigin
+        {
+            get { return _TaskOrigin; }
+            set { _TaskOrigin = value; }
+        }
+
+        public DateTime StartDate
+        {
+            get { return _StartDate; }
+            set { _StartDate = value; }
+        }
+
+        protected string _HumanText;
+        public string HumanText
+        {
+            get { return _HumanText; }
+            set { _HumanText = value ?? ""; }
+        }
+
+        public DateTime DueDate
+        {
+            get { return _DueDate; }
+            set { _DueDate = value; }
+        }
+
+        public string CurrentUser
+        {
+            get { return _CurrentUser; }
+            // Null or empty becomes "system", matching the constructor default.
+            set { _CurrentUser = string.IsNullOrEmpty(value) ? "system" : value; }
+        }
+
+        public string DatabasePath
+        {
+            get { return _DatabasePath; }
+            // Null or empty falls back to the current directory ".\\".
+            set { _DatabasePath = string.IsNullOrEmpty(value) ? ".\\" : value; }
+        }
+
+        public static SchedulerInput FromString(string XmlString)
+        {
+            // Deserializes the launch XML. Elements missing from it keep the constructor defaults
+            // below.
+            return ReSourceObject.FromString<SchedulerInput>(XmlString);
+        }
+
+        public static SchedulerInput FromXmlDocument(XmlDocument XmlDoc)
+        {
+            return ReSourceObject.FromXmlDocument<SchedulerInput>(XmlDoc);
+        }
+
+        #region Constructors
+        /// <summary>
+        /// Defaults used when the XML omits a value: origin "Job2", no start or due date
+        /// (MinValue), user "system", path ".\\".
+        /// </summary>
+        public SchedulerInput()
+            : base()
+        {
+            this._TaskOrigin = "Job2";
+            this._StartDate = DateTime.MinValue;
+            this._HumanText = "";
+            this._DueDate = DateTime.MinValue;
+            this._CurrentUser = "system";
+            this._DatabasePath = ".\\";
+        }
+        #endregion
+    }
+}

@@ -1,0 +1,9 @@
+namespace ReSource
+{
+	public interface ILogging : IService
+	{
+		string Path { get; set; }
+		
+		void LogError(string Message);
+	}
+}
