@@ -101,6 +101,10 @@ namespace ReSource.Database
             DBTable TempTable = null;
             DBColumn TempCol = null;
 
+            // Open the connection first, as every other operation does
+            if (!this.Open())
+                return;
+
             DataTable SQLSchema = this._Conn.GetSchema("Tables");
 
             foreach (DataRow TempRow in SQLSchema.Rows)
@@ -166,6 +170,9 @@ namespace ReSource.Database
                     }
                 }
             }
+
+            // Shut Down Database Connection
+            this.Close();
         }
     }
 }

@@ -56,6 +56,8 @@ namespace ReSource
 
 		public void ToFile(string Filename)
 		{
+			// ToString declares utf-16, so the file is written in that encoding
+			File.WriteAllText(Filename, ToString(), System.Text.Encoding.Unicode);
 		}
 
 		public override string ToString()
