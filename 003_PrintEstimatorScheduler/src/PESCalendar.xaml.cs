@@ -187,7 +187,7 @@ namespace PrintEstimatorScheduler {
           _Source = FindAnchestor<ListBox>( (DependencyObject)e.OriginalSource );
           Schedule obj = lbi.Content as Schedule;
           if( obj != null ) {
-            DataObject dragData = new DataObject( "ScheduleFormat", obj );
+            System.Windows.DataObject dragData = new System.Windows.DataObject( "ScheduleFormat", obj );
             DragDrop.DoDragDrop( lbi, dragData, DragDropEffects.Move );
           }
         }
@@ -390,7 +390,7 @@ namespace PrintEstimatorScheduler {
       ListBox ListBoxInDay;
       DateTime Start = CalculateDateRangeStart(); 
       if( WEEKS_IN_MONTH == 6 ) {
-        WEEKS_IN_MONTH = WeeksInMonth( Start );
+        WEEKS_IN_MONTH = WeeksInMonth( FocusDate.SelectedDate != null ? FocusDate.SelectedDate.Value : DateTime.Today );
       }
 
       Deposit.RowDefinitions.Clear();

@@ -141,6 +141,8 @@ namespace PrintEstimatorScheduler
 
         #region receives inputs from PE and returns outputs
 
+        protected SchedulerInput _Input;
+
         public SchedulerInput Input
         {
             get
@@ -152,6 +154,8 @@ namespace PrintEstimatorScheduler
                 _Input = value;
             }
         }
+
+        protected SchedulerOutput _Return;
 
         public SchedulerOutput Return
         {

@@ -38,6 +38,11 @@ namespace PrintEstimatorScheduler.Data
             }
         }
 
+        override public string WhereClause()
+        {
+            return "Name='" + Name.Replace("'", "''") + "'";
+        }
+
         public JobStatus()
             : base()
         {

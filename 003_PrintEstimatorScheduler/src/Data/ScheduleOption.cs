@@ -75,13 +75,16 @@ namespace PrintEstimatorScheduler.Data
             return "ScheduleOptionId=" + ScheduleOptionId.ToString();
         }
 
-        override public bool SaveChanges(IDatabase SaveTo)
+        /// <summary>
+        /// The one-argument SaveChanges of DataObjectLastMod also comes here, with "system" as the
+        /// modifying user.
+        /// </summary>
+        override public bool SaveChanges(IDatabase SaveTo, string NewLastModifiedBy)
         {
             bool WasSaved = true;
             if (this.Changed)
             {
-                // Saves with "system" as the modifying user, whoever is logged in.
-                WasSaved = base.SaveChanges(SaveTo, "system");
+                WasSaved = base.SaveChanges(SaveTo, NewLastModifiedBy);
 
                 // A newly inserted option gets its id by name lookup, so option names are expected
                 // to be unique.

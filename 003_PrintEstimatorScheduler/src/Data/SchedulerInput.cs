@@ -7,12 +7,14 @@ namespace PrintEstimatorScheduler.Data
 {
     public partial class SchedulerInput : ReSourceObject
     {
+        protected string _TaskOrigin;
         public string TaskOrigin
         {
             get { return _TaskOrigin; }
             set { _TaskOrigin = value; }
         }
 
+        protected DateTime _StartDate;
         public DateTime StartDate
         {
             get { return _StartDate; }
@@ -26,12 +28,14 @@ namespace PrintEstimatorScheduler.Data
             set { _HumanText = value ?? ""; }
         }
 
+        protected DateTime _DueDate;
         public DateTime DueDate
         {
             get { return _DueDate; }
             set { _DueDate = value; }
         }
 
+        protected string _CurrentUser;
         public string CurrentUser
         {
             get { return _CurrentUser; }
@@ -39,12 +43,17 @@ namespace PrintEstimatorScheduler.Data
             set { _CurrentUser = string.IsNullOrEmpty(value) ? "system" : value; }
         }
 
+        protected string _DatabasePath;
         public string DatabasePath
         {
             get { return _DatabasePath; }
             // Null or empty falls back to the current directory ".\\".
             set { _DatabasePath = string.IsNullOrEmpty(value) ? ".\\" : value; }
         }
+
+        public int TaskIndex { get; set; }
+
+        public int CustomerId { get; set; }
 
         public static SchedulerInput FromString(string XmlString)
         {

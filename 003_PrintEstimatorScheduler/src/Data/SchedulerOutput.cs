@@ -4,10 +4,12 @@ using ReSource;
 namespace PrintEstimatorScheduler.Data
 {
     /// <summary>
-    /// Result object for a launch. It declares no members of its own.
+    /// Result object for a launch: the id of the job's project-end milestone, handed back as XML.
     /// </summary>
     public class SchedulerOutput : ReSourceObject
     {
+        public int ProjectEndId { get; set; }
+
         #region Constructors
         public SchedulerOutput()
             : base()
