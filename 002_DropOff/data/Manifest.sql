@@ -1,0 +1,1 @@
+CREATE TABLE ShipArc (Autokey COUNTER PRIMARY KEY, [Date] DATETIME, [Time] DATETIME, man_end INTEGER, carrier TEXT(10));
