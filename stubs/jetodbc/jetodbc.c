@@ -67,13 +67,13 @@ static char last(const buf *b)
 static int date(const char *s, size_t len, buf *out)
 {
     char t[64], ampm[3] = "", tail;
-    int mo = 12, d = 30, y = 1899, h = 0, mi = 0, sec = 0, k = 0, r;
+    int mo, d, y, h = 0, mi = 0, sec = 0, k = 0, r;
     if (len >= sizeof t) return 0;
     memcpy(t, s, len);
     t[len] = 0;
     if (sscanf(t, "%d/%d/%d%n", &mo, &d, &y, &k) == 3 && (t[k] == 0 || t[k] == ' ')) {
         if (t[k]) k++;
-    } else k = 0;
+    } else mo = 12, d = 30, y = 1899, k = 0;
     if (t[k]) {
         r = sscanf(t + k, "%d:%d:%d %2[AaPpMm] %c", &h, &mi, &sec, ampm, &tail);
         if (r < 3) r = sscanf(t + k, "%d:%d %2[AaPpMm] %c", &h, &mi, ampm, &tail) + 1;
