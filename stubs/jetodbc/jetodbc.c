@@ -90,6 +90,7 @@ static int date(const char *s, size_t len, buf *out)
 static const char *types[][2] = {
     {"COUNTER", "INTEGER PRIMARY KEY AUTOINCREMENT"}, {"YESNO", "BIT"}, {"LONG", "INTEGER"},
     {"SHORT", "SMALLINT"}, {"SINGLE", "REAL"}, {"CURRENCY", "NUMERIC(19,4)"}, {"MEMO", "TEXT"},
+    {"TEXT", "TEXT"},
 };
 
 /* Access SQL s[0..n) into SQLite SQL, appended to out. */
@@ -136,6 +137,15 @@ static void rewrite(const char *s, size_t n, int ddl, buf *out)
                 if (!strncasecmp(w, "COUNTER", 7) && n - k >= 7 && !strncasecmp(s + k, "PRIMARY", 7)) {
                     for (k += 7; k < n && isspace((unsigned char)s[k]); k++) ;
                     if (n - k >= 3 && !strncasecmp(s + k, "KEY", 3)) j = k + 3;
+                }
+                /* Access compares and sorts text without regard to case. */
+                if (!strcmp(to, "TEXT")) {
+                    if (k < n && s[k] == '(') {
+                        j = closing(s, k, n);
+                        j = j < n ? j + 1 : n;
+                        put(out, s + k, j - k);
+                    }
+                    puts_(out, " COLLATE NOCASE");
                 }
             } else put(out, w, len);
             i = j;
