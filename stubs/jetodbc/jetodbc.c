@@ -5,7 +5,9 @@
  * and its data layer send is rewritten into SQLite's, and SQLite's "no such table" error reads
  * as Access's. Only the entry points changed here are defined; unixODBC finds the others in the
  * SQLite driver, and these reach it through dlsym(RTLD_NEXT, ...). unixODBC turns the W calls
- * that Mono makes into these ANSI ones. */
+ * that Mono makes into these ANSI ones: Mono's commands reach SQLExecDirect, with or without
+ * parameters, and unixODBC collects errors with SQLError; SQLPrepare (OdbcCommand.Prepare) and
+ * SQLGetDiagRec are there for the other paths. */
 #define _GNU_SOURCE
 #include <ctype.h>
 #include <dlfcn.h>
