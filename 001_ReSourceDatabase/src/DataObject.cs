@@ -161,7 +161,7 @@ namespace ReSource.Database
             {
                 try
                 {
-                    Atts = TempPI.GetCustomAttributes(typeof(ExcludeFromLoadAttribute), true);
+                    Atts = Attribute.GetCustomAttributes(TempPI, typeof(ExcludeFromLoadAttribute), true);
 
                     // if this property can be written to and  it's the column we are processing....
                     if (TempPI.CanWrite && Values.ContainsKey(TempPI.Name) && Atts.Length == 0)
@@ -205,7 +205,7 @@ namespace ReSource.Database
             {
                 try
                 {
-                    Atts = TempPI.GetCustomAttributes(typeof(ExcludeFromSaveAttribute), true);
+                    Atts = Attribute.GetCustomAttributes(TempPI, typeof(ExcludeFromSaveAttribute), true);
 
                     // if this property can be written to and  it's the column we are processing....
                     if (TempPI.CanRead && Atts.Length == 0)
@@ -242,6 +242,8 @@ namespace ReSource.Database
 
             if (Result != 1)
                 successful = false;
+            else
+                this.NewObject = false;
 
             return successful;
         }
@@ -258,6 +260,8 @@ namespace ReSource.Database
             {
                 if(DeleteFrom.Delete(this.TableName, this.WhereClause()) != 1)
                     successful = false;
+                else
+                    this.NewObject = true;
             }
 
             return successful;

@@ -111,7 +111,7 @@ namespace ReSourceMain
                 if (_PKGId != value)
                 {
                     _PKGId = value;
-                    OnPropertyChanged("PackageIDNumber");
+                    OnPropertyChanged("PKGId");
                 }
             }
         }
@@ -1348,7 +1348,7 @@ namespace ReSourceMain
                 if (_Stackable != value)
                 {
                     _Stackable = value;
-                    OnPropertyChanged("Stackable ");
+                    OnPropertyChanged("Stackable");
                 }
             }
         }
@@ -1362,7 +1362,7 @@ namespace ReSourceMain
                 if (_ShipmentInstructions != value)
                 {
                     _ShipmentInstructions = value;
-                    OnPropertyChanged("ShipmentInstructions ");
+                    OnPropertyChanged("ShipmentInstructions");
                 }
             }
         }
@@ -1716,7 +1716,7 @@ namespace ReSourceMain
                     Status = myrow["Status"].ToString();
                     Voided = myrow["Voided"].ToString();
                     Zone = myrow["Zone"].ToString();
-                    DeptName = myrow["Zone"].ToString();
+                    DeptName = myrow["DeptName"].ToString();
                     DeptNum = SafeInt(myrow["DeptNum"].ToString());
                     JobName = myrow["JobName"].ToString();
                     JobNum = SafeInt(myrow["JobNum"].ToString());
@@ -1734,7 +1734,7 @@ namespace ReSourceMain
                     RealDblDelvDate = SafeDouble(myrow["RealDblDelvDate"].ToString());
                     OvrDim = myrow["OvrDim"].ToString();
                     DidLabel = myrow["DidLabel"].ToString();
-                    ManifestNum = SafeDecimal(myrow["DidLabel"].ToString());
+                    ManifestNum = SafeDecimal(myrow["ManifestNum"].ToString());
                     CarServId = myrow["CarServId"].ToString();
                     CarServAbbrv = myrow["CarServAbbrv"].ToString();
                     CarServText0 = myrow["CarServText0"].ToString();
@@ -1760,7 +1760,7 @@ namespace ReSourceMain
                     NumAirborneExt = SafeInt(myrow["NumAirborneExt"].ToString());
                     POSReceiptNum = SafeInt(myrow["POSReceiptNum"].ToString());
                     ShipmentIDNumber = SafeDecimal(myrow["ShipmentIDNumber"].ToString());
-                    ServiceIDNumber = SafeInt(myrow["ShipmentIDNumber"].ToString());
+                    ServiceIDNumber = SafeInt(myrow["ServiceIDNumber"].ToString());
                     RateFileName = myrow["RateFileName"].ToString();
                     MailboxForwardingFee = SafeDecimal(myrow["MailboxForwardingFee"].ToString());
                     MMWeight = myrow["MMWeight"].ToString();
@@ -1997,7 +1997,7 @@ namespace ReSourceMain
                             Selected = myrow["Selected"].ToString(),
                             Selection0 = myrow["Selection0"].ToString(),
                             Selection1 = myrow["Selection1"].ToString(),
-                            Cost = SafeDecimal(myrow["Selection1"].ToString()), 
+                            Cost = SafeDecimal(myrow["Cost"].ToString()), 
                             Retail = SafeDecimal(myrow["Retail"].ToString()),
                             SpecialOption0 = SafeInt(myrow["SpecialOption0"].ToString()),
                             SpecialOption1 = SafeInt(myrow["SpecialOption1"].ToString()), 
@@ -2063,7 +2063,7 @@ namespace ReSourceMain
                             DutiesPayType = myrow["DutiesPayType"].ToString() ,
                             RecipientCustomsIdType = myrow["RecipientCustomsIdType"].ToString() ,
                             RecipientCustomsIdValue = myrow["RecipientCustomsIdValue"].ToString() ,
-                            InsuranceChargesAmount = SafeDouble(myrow["RecipientCustomsIdValue"].ToString()) ,
+                            InsuranceChargesAmount = SafeDouble(myrow["InsuranceChargesAmount"].ToString()) ,
                             CommercialInvoiceComment1 = myrow["CommercialInvoiceComment1"].ToString() ,
                             CommercialInvoiceComment2 = myrow["CommercialInvoiceComment2"].ToString() ,
                             CommercialInvoiceComment3 = myrow["CommercialInvoiceComment3"].ToString() ,
@@ -2074,7 +2074,7 @@ namespace ReSourceMain
                             CommercialInvoiceTermsOfSale = SafeInt(myrow["CommercialInvoiceTermsOfSale"].ToString()) ,
                             ExportDetailB13AFilingOption = SafeInt(myrow["ExportDetailB13AFilingOption"].ToString()) ,
                             ExportDetailExportComplianceStatement = myrow["ExportDetailExportComplianceStatement"].ToString() ,
-                            PartiestoTransactionAreRelated = Convert.ToBoolean(myrow["DutiesPayType"].ToString()) ,
+                            PartiestoTransactionAreRelated = Convert.ToBoolean(myrow["PartiestoTransactionAreRelated"].ToString()) ,
                             CommercialInvoicePackingChargesAmount = SafeDouble(myrow["CommercialInvoicePackingChargesAmount"].ToString()) ,
                             CommercialInvoiceDetails = SafeInt(myrow["CommercialInvoiceDetails"].ToString()) ,
                             CommercialInvoiceHandlingChargesAmount = SafeDouble(myrow["CommercialInvoiceHandlingChargesAmount"].ToString()) ,
@@ -2124,7 +2124,7 @@ namespace ReSourceMain
                             RoutingDay = myrow["RoutingDay"].ToString(),
                             AirbillType = myrow["AirbillType"].ToString(),
                             Services = myrow["Services"].ToString(),
-                            CODAmount = SafeDecimal(myrow["OriginStation"].ToString()),
+                            CODAmount = SafeDecimal(myrow["CODAmount"].ToString()),
                             CODPayType = myrow["CODPayType"].ToString(),
                             AddlInfo1 = myrow["AddlInfo1"].ToString(),
                             AddlInfo2 = myrow["AddlInfo2"].ToString(),
