@@ -1,0 +1,61 @@
+using System;
+using System.Data.Common;
+using System.Data.Odbc;
+using System.IO;
+using System.Text.RegularExpressions;
+using ReSource.Database;
+
+namespace ReSource.Tests
+{
+	/// <summary>
+	/// Test helper: a GenericDB over ODBC, the way AccessDB is one over OleDb (which Mono lacks), on
+	/// a new SQLite file, so GenericDB's own statements run against a real database. Like Access,
+	/// the driver binds parameters by position: each @Name becomes a ? marker.
+	/// </summary>
+	class OdbcDB : GenericDB
+	{
+		protected OdbcConnection _Conn;
+
+		public OdbcDB(string ConnectionString) : base(ConnectionString) { }
+
+		public static OdbcDB NewFile(params string[] CreateStatements)
+		{
+			string File = Path.Combine(Path.GetTempPath(), "resource-tests-" + Guid.NewGuid().ToString("N") + ".db");
+			OdbcDB Db = new OdbcDB("Driver=/usr/lib/x86_64-linux-gnu/odbc/libsqlite3odbc.so;Database=" + File);
+			foreach (string Create in CreateStatements)
+				Db.InsertUpdateDelete(Create);
+			return Db;
+		}
+
+		public override DbConnection Conn
+		{
+			get { return _Conn; }
+			protected set { _Conn = (OdbcConnection)value; }
+		}
+
+		protected override bool Open()
+		{
+			try
+			{
+				Conn = new OdbcConnection(ConnString);
+				Conn.Open();
+			}
+			catch
+			{
+				Conn = null;
+				InError = true;
+			}
+			return !InError;
+		}
+
+		public override DbCommand GetCommand(string SQLStatement)
+		{
+			return new OdbcCommand(Regex.Replace(SQLStatement, @"@\w+", "?"), _Conn);
+		}
+
+		public override DbParameter GetParameter(string Name, object Value)
+		{
+			return new OdbcParameter(Name, Value);
+		}
+	}
+}
