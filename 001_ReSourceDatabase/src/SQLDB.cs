@@ -146,7 +146,7 @@ namespace ReSource.Database
                     if (TempColRow.ItemArray[11].GetType() != System.DBNull.Value.GetType())
                     {
                         TempCol.GenericType = DBColumnType.Numeric;
-                        TempCol.Precision = (short)TempColRow.ItemArray[11];
+                        TempCol.Precision = Convert.ToInt32(TempColRow.ItemArray[10]);
                     }
 
                     if (TempColRow.ItemArray[13].GetType() != System.DBNull.Value.GetType())
