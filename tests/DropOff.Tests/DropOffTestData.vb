@@ -22,8 +22,8 @@ Public Module DropOffTestData
     ''' <summary>Makes the store and points the POS stand-in and the data classes at it, as FormDropOff does; returns the data folder.</summary>
     Public Function NewDataFolder() As String
         Dim store As String = Path.Combine(Path.GetTempPath(), "DropOffTests", Guid.NewGuid.ToString("N"))
+        Directory.CreateDirectory(store)
         For Each f As String In Directory.GetFiles(Path.Combine(RepoRoot, "stubs", "ReSourcePOS", "sample"))
-            Directory.CreateDirectory(store)
             File.Copy(f, Path.Combine(store, Path.GetFileName(f)))
         Next
         ReSourcePOS.POSData.Folder = store
