@@ -118,7 +118,7 @@ Namespace DhlReporting
             MyBase.New
             ' Every operation posts to this one address, query string included. The SOAPAction
             ' header and the wrapper element name select the operation, not the address.
-            Me.Url = "http://www.shipping-portal.example/DesktopModules/IWeb/webservice.asmx?op=RsaAddDropOff"
+            Me.Url = Global.DropOff.My.MySettings.Default.DropOff_DhlReporting_WebService
             ' This runs after the Url assignment above, so the check in the setter saw the flag
             ' still False during construction. From here on the flag is True, and nothing in this
             ' class sets it back to False. Later Url changes on an instance built by this

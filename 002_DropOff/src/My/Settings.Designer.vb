@@ -73,6 +73,16 @@ Namespace My
                 Return CType(Me("HipReportingTester_HipReporting_WebService"),String)
             End Get
         End Property
+        
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("http://www.shipping-portal.example/DesktopModules/IWeb/webservice.asmx?op=RsaAddDropOff"),  _
+         Global.System.Configuration.SpecialSettingAttribute(Global.System.Configuration.SpecialSetting.WebServiceUrl)>  _
+        Public ReadOnly Property DropOff_DhlReporting_WebService() As String
+            Get
+                Return CType(Me("DropOff_DhlReporting_WebService"),String)
+            End Get
+        End Property
     End Class
 End Namespace
 
