@@ -67,7 +67,7 @@ Module DhlReportingService
         Dim waybill As String = body.<WaybillNo>.Value
         Dim refusal As String = Nothing
         If header Is Nothing OrElse header.<PortalID>.Value <> Settings("PortalID") OrElse header.<UserName>.Value <> Settings("UserName") OrElse header.<Password>.Value <> Settings("Password") Then
-            refusal = "DHL did not accept the web portal ID, user name and password of the shipping setup."
+            refusal = "DHL refused the shipping setup's web portal ID, user name or password."
         End If
         Select Case name
             Case "RsaAddDropOff"
@@ -92,7 +92,7 @@ Module DhlReportingService
                 If total = 0 Then Return Status(5, "There are no DHL drop-offs to close out on account " & accountNo & ".")
                 If quantity <> total Then Return Status(6, "DHL has " & total & " pieces logged for pickup, not " & quantity & ": run the close-out again.")
                 open.Clear()
-                Return Status(0, "DHL pickup closed out: " & total & " pieces on account " & accountNo & ".")
+                Return Status(0, "DHL pickup closed out on account " & accountNo & " (pieces: " & total & ").")
         End Select
         Throw New NotSupportedException("The DHL reporting stand-in does not answer " & name & ".")
     End Function
