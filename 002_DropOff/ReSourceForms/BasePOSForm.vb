@@ -98,7 +98,16 @@ Namespace BaseForms
         ''' </summary>
         Public Sub ResetDGVLocation(ByVal grid As DataGridView, ByVal x As Integer, ByVal y As Integer, ByVal row As Integer)
             grid.ClearSelection()
-            If row >= 0 AndAlso row < grid.Rows.Count Then grid.Rows(row).Selected = True
+            If row >= 0 AndAlso row < grid.Rows.Count Then
+                ' Making a visible cell of the row current scrolls the row into view.
+                For Each column As DataGridViewColumn In grid.Columns
+                    If column.Visible Then
+                        grid.CurrentCell = grid.Rows(row).Cells(column.Index)
+                        Exit For
+                    End If
+                Next
+                grid.Rows(row).Selected = True
+            End If
             If y >= 0 AndAlso y < grid.Rows.Count Then grid.FirstDisplayedScrollingRowIndex = y
             If x > 0 Then grid.HorizontalScrollingOffset = x
         End Sub

@@ -19,7 +19,7 @@ Namespace BaseForms
             Me.SuspendLayout()
             lblInstructions.Name = "lblInstructions"
             lblInstructions.Location = New Point(4, 4)
-            lblInstructions.Size = New Size(380, 32)
+            lblInstructions.Size = New Size(380, 36)
             lblInstructions.TabIndex = 0
             btnCancel.Name = "btnCancel"
             btnCancel.Text = "Cancel"
