@@ -17,25 +17,10 @@ Namespace BaseForms
 
         Public Sub New()
             Me.SuspendLayout()
-            btnCancel.Name = "btnCancel"
-            btnCancel.Text = "Cancel"
-            btnCancel.Location = New Point(200, 240)
-            btnCancel.Size = New Size(94, 30)
-            btnCancel.TabIndex = 101
-            btnCancel.UseVisualStyleBackColor = True
-            btnSave.Name = "btnSave"
-            btnSave.Text = "Save"
-            btnSave.Location = New Point(299, 240)
-            btnSave.Size = New Size(94, 30)
-            btnSave.TabIndex = 100
-            btnSave.UseVisualStyleBackColor = True
+            SetUpButton(btnCancel, "Cancel", 200, 240, 94, 101)
+            SetUpButton(btnSave, "Save", 299, 240, 94, 100)
             btnSave.Visible = False
-            btnClose.Name = "btnClose"
-            btnClose.Text = "Close"
-            btnClose.Location = New Point(299, 240)
-            btnClose.Size = New Size(94, 30)
-            btnClose.TabIndex = 102
-            btnClose.UseVisualStyleBackColor = True
+            SetUpButton(btnClose, "Close", 299, 240, 94, 102)
             Me.ClientSize = New Size(400, 300)
             Me.Controls.AddRange(New Control() {btnCancel, btnSave, btnClose})
             Me.ResumeLayout(False)

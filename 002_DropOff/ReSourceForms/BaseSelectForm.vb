@@ -21,19 +21,9 @@ Namespace BaseForms
             lblInstructions.Location = New Point(4, 4)
             lblInstructions.Size = New Size(380, 36)
             lblInstructions.TabIndex = 0
-            btnCancel.Name = "btnCancel"
-            btnCancel.Text = "Cancel"
+            SetUpButton(btnCancel, "Cancel", 196, 276, 88, 101)
             btnCancel.DialogResult = DialogResult.Cancel
-            btnCancel.Location = New Point(196, 276)
-            btnCancel.Size = New Size(88, 30)
-            btnCancel.TabIndex = 101
-            btnCancel.UseVisualStyleBackColor = True
-            btnUse.Name = "btnUse"
-            btnUse.Text = "Use"
-            btnUse.Location = New Point(294, 276)
-            btnUse.Size = New Size(88, 30)
-            btnUse.TabIndex = 100
-            btnUse.UseVisualStyleBackColor = True
+            SetUpButton(btnUse, "Use", 294, 276, 88, 100)
             Me.ClientSize = New Size(389, 336)
             Me.Controls.AddRange(New Control() {lblInstructions, btnCancel, btnUse})
             Me.AcceptButton = btnUse

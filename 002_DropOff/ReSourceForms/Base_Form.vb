@@ -49,6 +49,16 @@ Namespace BaseForms
             MyBase.OnLoad(e)
         End Sub
 
+        ''' <summary>Sets up a base form's button "btn" + text, as the designer would.</summary>
+        Protected Shared Sub SetUpButton(ByVal button As Button, ByVal text As String, ByVal x As Integer, ByVal y As Integer, ByVal width As Integer, ByVal tabIndex As Integer)
+            button.Name = "btn" & text
+            button.Text = text
+            button.Location = New Point(x, y)
+            button.Size = New Size(width, 30)
+            button.TabIndex = tabIndex
+            button.UseVisualStyleBackColor = True
+        End Sub
+
         Private Shared Sub AddSelectAllOnFocus(ByVal container As Control)
             For Each c As Control In container.Controls
                 If TypeOf c Is TextBox Then AddHandler c.Enter, AddressOf SelectAllText
