@@ -122,6 +122,8 @@ Partial Public Class FormDropOff
             For Each c As DataGridViewColumn In DataGridView1.Columns
                 c.ContextMenuStrip = ContextMenuStripCopy
             Next
+            ' Mono's grid never shows a column's menu, only the grid's own.
+            DataGridView1.ContextMenuStrip = ContextMenuStripCopy
 
             setup.Fill()
             Me.ActiveControl = txtTrackingNum
