@@ -1,0 +1,162 @@
+Imports System.Data.Odbc
+Imports System.IO
+Imports System.Reflection
+Imports System.Windows.Forms
+Imports Xunit
+
+''' <summary>Drop-offs (D2), their deletion (D5), browsing (D6) and a re-scanned received package (D7), through the form as the clerk uses it; then the rules they rest on.</summary>
+Public Class JobsDropOff
+    Private Const Ups As String = "1Z999AA10123456784"
+
+    ''' <summary>Types a number into the tracking box and leaves it, as a scan or Tab does; the form parses it then.</summary>
+    Private Shared Sub Scan(ByVal f As FormDropOff, ByVal number As String)
+        f.ActiveControl = Find(Of TextBox)(f, "txtTrackingNum")
+        Find(Of TextBox)(f, "txtTrackingNum").Text = number
+        f.ActiveControl = Find(Of TextBox)(f, "txtShipperNum")
+    End Sub
+
+    ''' <summary>Raises a mouse event the form acts on (Add on its click, Select Customer on the button's release), which PerformClick does not.</summary>
+    Private Shared Sub Mouse(ByVal c As Control, ByVal onEvent As String)
+        GetType(Control).GetMethod(onEvent, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0)})
+    End Sub
+
+    Private Shared Function Grid(ByVal f As FormDropOff) As DataGridView
+        Return Find(Of DataGridView)(f, "DataGridView1")
+    End Function
+
+    ''' <summary>The grid's tracking numbers, top to bottom, or only the selected ones'.</summary>
+    Private Shared Function Shown(ByVal f As FormDropOff, Optional ByVal selectedOnly As Boolean = False) As String()
+        Return Grid(f).Rows.Cast(Of DataGridViewRow).Where(Function(r) r.Selected OrElse Not selectedOnly).Select(Function(r) CStr(r.Cells("colTrackNo").Value)).ToArray
+    End Function
+
+    Private Shared Function Checked(ByVal f As FormDropOff, ByVal group As String) As String
+        Return If(Find(Of GroupBox)(f, group).Controls.OfType(Of RadioButton).SingleOrDefault(Function(b) b.Checked)?.Text, "")
+    End Function
+
+    Private Shared Sub AddDropOff(ByVal trackNo As String, ByVal entered As Date, Optional ByVal reported As Boolean = False)
+        Assert.Equal("", New DropOffPackage With {.Carrier = 1, .Service = 1, .TrackNo = trackNo, .DateEntered = entered, .NumberofPackages = 1, .ReportedToCarrier = reported}.Add(0))
+    End Sub
+
+    Private Shared Sub AddReceived(ByVal trackNo As String, ByVal entered As Date, Optional ByVal pickedUpBy As String = "")
+        Assert.Equal("", New ReceivingPackage With {.Carrier = 1, .Service = 4, .CustomerID = 2, .MailBox = "101", .TrackNo = trackNo, .DateEntered = entered, .ReceivedPackageType = 1,
+                                                    .PickedUp = pickedUpBy <> "", .PickedUpBy = pickedUpBy, .DatePickedUp = If(pickedUpBy = "", #1/1/1980#, entered)}.Add(0))
+    End Sub
+
+    ''' <summary>D2: each scanned number is parsed to its carrier and service, saved with weight and customer, and sold at the POS; a too-short number is refused first.</summary>
+    <Fact>
+    Public Sub D2_DropOffsAreParsedSavedAndSoldAtThePOS()
+        Dim ars As String = Path.Combine(NewDataFolder(), "ARS.MDB")
+        Dim messages As New List(Of String)
+        Dialogs.Launch(0, Sub(f)
+                              Scan(f, Ups)
+                              Find(Of NumericUpDown)(f, "nudWeight").Value = 2.5D
+                              Mouse(Find(Of Button)(f, "btnSelectCust"), "OnMouseUp")
+                              Mouse(Find(Of Button)(f, "btnAdd"), "OnMouseClick")
+                              Scan(f, "1234")
+                              Mouse(Find(Of Button)(f, "btnAdd"), "OnMouseClick")
+                              Scan(f, "123456789012")
+                              Mouse(Find(Of Button)(f, "btnAdd"), "OnMouseClick")
+                          End Sub,
+                          Sub(lookup)
+                              Find(Of ListView)(lookup, "lstCustomers").Items.Cast(Of ListViewItem).Single(Function(i) i.Text = "4").Selected = True
+                              Click(lookup, "btnOK")
+                          End Sub, Reply(messages, "OK"))
+        Assert.Equal({"Please complete data entry. " & vbNewLine & "Tracking number not entered or too short" & vbCrLf & "Carrier not selected" & vbCrLf & "Service not selected for Drop Off"}, messages)
+        Assert.Equal(1, CInt(Execute(ars, "SELECT COUNT(*) FROM ARSPackages WHERE TrackNo = '" & Ups & "' AND Carrier = 1 AND Service = 1 AND ShipNo = '999AA1' AND CustomerID = 4 AND Weight = 2.5 AND ReportedToCarrier = 0")))
+        Assert.Equal(1, CInt(Execute(ars, "SELECT COUNT(*) FROM ARSPackages WHERE TrackNo = '123456789012' AND Carrier = 2 AND Service = 6 AND CustomerID = 0 AND Weight = 1")))
+        Assert.Equal(2, CInt(Execute(ars, "SELECT COUNT(*) FROM ARSPackages")))
+        Assert.Equal("DROPOFF" & vbTab & "1" & vbTab & "Drop Off UPS : " & Ups & vbCrLf & "DROPOFF" & vbTab & "1" & vbTab & "Drop Off FedEx : 123456789012" & vbCrLf,
+                     File.ReadAllText(Path.Combine(ReSourcePOS.POSData.Folder, "Sales", "1001.txt")))
+        ' The customer is no longer a prospect at the POS.
+        Assert.EndsWith("Garcia" & vbTab & vbTab & "2175550103" & vbTab & vbTab & vbTab & "0" & vbTab & "0", File.ReadAllLines(Path.Combine(ReSourcePOS.POSData.Folder, "Customers.txt"))(3))
+    End Sub
+
+    ''' <summary>D5: of two selected drop-offs, the one not yet reported is deleted; the reported one is kept and the clerk told why.</summary>
+    <Fact>
+    Public Sub D5_OnlyUnreportedDropOffsAreDeleted()
+        Dim ars As String = Path.Combine(NewDataFolder(), "ARS.MDB")
+        AddDropOff(Ups, Now)
+        AddDropOff("123456789012", Now, reported:=True)
+        Dim messages As New List(Of String)
+        Dim left As String() = Nothing
+        Dialogs.Launch(0, Sub(f)
+                              Grid(f).SelectAll()
+                              Click(f, "btnDelete")
+                              left = Shown(f)
+                          End Sub, Reply(messages, "OK"))
+        Assert.Equal({"You may not delete packages that have already been picked up by the carrier."}, messages)
+        Assert.Equal({"123456789012"}, left)
+        Assert.Equal("123456789012", Execute(ars, "SELECT TrackNo FROM ARSPackages"))
+        Assert.Equal(1, CInt(Execute(ars, "SELECT COUNT(*) FROM ARSPackages")))
+    End Sub
+
+    ''' <summary>D6: today's drop-offs, then a date range, then all dates; previous and next; the selected tracking numbers copied; unselect; then received and picked-up packages.</summary>
+    <Fact>
+    Public Sub D6_PackagesAreBrowsed()
+        NewDataFolder()
+        AddDropOff("T0DAY00001", Today.AddHours(9))
+        AddDropOff("5DAYS00002", Today.AddDays(-5))
+        AddDropOff("40DAYS0003", Today.AddDays(-40))
+        AddReceived("RECEIVED04", Now)
+        AddReceived("PICKEDUP05", Now, "Ann Lee")
+        Dim views As New List(Of String())
+        Dim copied As String = Nothing
+        Dim pickedUpBy As String = Nothing
+        Dialogs.Launch(0, Sub(f)
+                              views.Add(Shown(f))
+                              Find(Of DateTimePicker)(f, "dtShowFrom").Value = Today.AddDays(-7)
+                              views.Add(Shown(f))
+                              Find(Of CheckBox)(f, "chkAllDates").Checked = True
+                              views.Add(Shown(f))
+                              Click(f, "btnUnselectPackages")
+                              For Each b As String In {"btnNext", "btnNext", "btnPrevious", "btnNext"}
+                                  Click(f, b)
+                                  views.Add(Shown(f, True))
+                              Next
+                              Grid(f).Rows(0).Selected = True
+                              GetType(DataGridView).GetMethod("OnCellMouseEnter", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Grid(f), {New DataGridViewCellEventArgs(0, 1)})
+                              Grid(f).ContextMenuStrip.Items(0).PerformClick()
+                              copied = Clipboard.GetText()
+                              Click(f, "btnUnselectPackages")
+                              views.Add(Shown(f, True))
+                              Find(Of RadioButton)(f, "radReceiving").Checked = True
+                              views.Add(Shown(f))
+                              Find(Of CheckBox)(f, "chkPickedUp").Checked = True
+                              views.Add(Shown(f))
+                              pickedUpBy = CStr(Grid(f).Rows(0).Cells("colPickedUpBy").Value)
+                          End Sub)
+        Assert.Equal({"T0DAY00001"}, views(0))
+        Assert.Equal({"5DAYS00002", "T0DAY00001"}, views(1))
+        Assert.Equal({"40DAYS0003", "5DAYS00002", "T0DAY00001"}, views(2))
+        Assert.Equal({"40DAYS0003"}, views(3))
+        Assert.Equal({"5DAYS00002"}, views(4))
+        Assert.Equal({"40DAYS0003"}, views(5))
+        Assert.Equal({"5DAYS00002"}, views(6))
+        Assert.Equal({"40DAYS0003", "5DAYS00002"}, copied.Split({vbCrLf}, StringSplitOptions.RemoveEmptyEntries).OrderBy(Function(t) t.Length).ThenBy(Function(t) t))
+        Assert.Empty(views(7))
+        Assert.Equal({"RECEIVED04"}, views(8))
+        Assert.Equal({"PICKEDUP05"}, views(9))
+        Assert.Equal("Ann Lee", pickedUpBy)
+    End Sub
+
+    ''' <summary>D7: a received package scanned again at the drop-off screen is found on its receiving day and handed to the pickup; the receipt is printed.</summary>
+    <Fact>
+    Public Sub D7_RescannedReceivedPackageIsOfferedForPickup()
+        Dim ars As String = Path.Combine(NewDataFolder(), "ARS.MDB")
+        AddReceived("1Z999AA10323456788", Today.AddDays(-3).AddHours(10))
+        Dim shownFrom As Date
+        Dialogs.Launch(0, Sub(f)
+                              Scan(f, "1Z999AA10323456788")
+                              shownFrom = Find(Of DateTimePicker)(f, "dtShowFrom").Value
+                          End Sub,
+                          Sub(pickup)
+                              Assert.Equal("Mary Jones", Find(Of TextBox)(pickup, "txtPickerUpper").Text)
+                              Find(Of TextBox)(pickup, "txtPickerUpper").Text = "John Jones"
+                              Click(pickup, "btnUse")
+                          End Sub)
+        Assert.Equal(Today.AddDays(-3), shownFrom.Date)
+        Assert.Equal(1, CInt(Execute(ars, "SELECT COUNT(*) FROM ReceivingPackageTbl WHERE PickedUp = 1 AND PickedUpBy = 'John Jones'")))
+        Assert.StartsWith("The package for Mary Jones, tracking number (1Z999AA10323456788), was picked up on ",
+                          File.ReadAllText(Path.Combine(ReSourcePOS.POSData.Folder, "Receipts", "1.txt")))
+    End Sub
+End Class
