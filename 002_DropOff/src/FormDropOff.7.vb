@@ -176,7 +176,7 @@ Partial Public Class FormDropOff
                     dgrFilling.Cells(colTitles.IndexOf("colMailbox")).Value = mailbox
                 Else
                     ' Set information available for DropOff Packages
-                    dgrFilling.Cells(colTitles.IndexOf("colReportedToCarrier")).Value = rdr.GetBoolean("ReportedToCarrier").ToString
+                    dgrFilling.Cells(colTitles.IndexOf("colReportedToCarrier")).Value = rdr.GetBoolean("ReportedToCarrier")
                     dgrFilling.Cells(colTitles.IndexOf("colPackageWeight")).Value = rdr.GetDouble("Weight").ToString
                 End If
 
