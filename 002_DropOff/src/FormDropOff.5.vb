@@ -116,10 +116,10 @@ Partial Public Class FormDropOff
                 ' and selections unchanged.
                 If (trackNum.Substring(12, 2) = "02" Or trackNum.Substring(12, 2) = "06" Or trackNum.Substring(12, 2) = "20") Then
 
+                    CheckRadioButton(gbCarrier, "FedEx")
                     ServiceCode = trackNum.Substring(12, 2)
                     postTrackNum = trackNum.Substring(12, 4)
                     txtTrackingNum.Text = trackNum.Substring(0, 12)
-                    CheckRadioButton(gbCarrier, "FedEx")
                     If Me.ServiceCode = "06" Then
                         CheckRadioButton(gbService, "2nd Day")
                     Else
@@ -255,21 +255,21 @@ Partial Public Class FormDropOff
             ElseIf (trackNum.Length = 32) Then 'FedEx Ground
                 ' For a 32-character scan this splits it into chars 0-15 (prefix), chars 16-27
                 ' (the 12-character number kept in the box) and chars 28-31 (suffix).
+                CheckRadioButton(gbCarrier, "FedEx")
                 preTrackNum = txtTrackingNum.Text.Substring(0, shipperIdBeg)
                 postTrackNum = txtTrackingNum.Text.Substring(tnEnd, 4)
                 txtTrackingNum.Text = txtTrackingNum.Text.Substring(shipperIdBeg, 12)
-                CheckRadioButton(gbCarrier, "FedEx")
                 CheckRadioButton(gbService, "Next Day")
             ElseIf (trackNum.Length > 23) Then
                 ' Only lengths 24-31 and 33 and up reach here, since 32 and 34 are caught earlier.
                 ' For length 30: the service code is chars 26-27, the kept number is chars 14-25,
                 ' and the suffix is chars 26-29.
                 If ((trackNum.Substring(trackNum.Length - 4, 2) = "02") Or (trackNum.Substring(trackNum.Length - 4, 2) = "06") Or (trackNum.Substring(trackNum.Length - 4, 2) = "20") Or (trackNum.Substring(trackNum.Length - 4, 2) = "22")) Then
+                    CheckRadioButton(gbCarrier, "FedEx")
                     ServiceCode = (trackNum.Substring(tnEnd, 2))
                     preTrackNum = trackNum.Substring(0, shipperIdBeg)
                     postTrackNum = trackNum.Substring(tnEnd, 4)
                     txtTrackingNum.Text = trackNum.Substring(shipperIdBeg, 12)
-                    CheckRadioButton(gbCarrier, "FedEx")
                     If (ServiceCode = "06") Then
                         CheckRadioButton(gbService, "2nd Day")
                     Else
