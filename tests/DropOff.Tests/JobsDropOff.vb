@@ -159,4 +159,99 @@ Public Class JobsDropOff
         Assert.StartsWith("The package for Mary Jones, tracking number (1Z999AA10323456788), was picked up on ",
                           File.ReadAllText(Path.Combine(ReSourcePOS.POSData.Folder, "Receipts", "1.txt")))
     End Sub
+    ''' <summary>What the form makes of a scanned number on a fresh entry: carrier, service, the number kept and the shipper number.</summary>
+    Private Shared Function Parsed(ByVal f As FormDropOff, ByVal number As String) As String
+        ' Switching modes resets the entry, as after each Add.
+        Find(Of RadioButton)(f, "radReceiving").Checked = True
+        Find(Of RadioButton)(f, "radDropOff").Checked = True
+        Scan(f, number)
+        Return String.Join("|", Checked(f, "gbCarrier"), Checked(f, "gbService"), Find(Of TextBox)(f, "txtTrackingNum").Text, Find(Of TextBox)(f, "txtShipperNum").Text)
+    End Function
+
+    <Theory>
+    <InlineData("1Z999AA13812345678", "UPS|2nd Day|1Z999AA13812345678|999AA1")>
+    <InlineData("1Z999AA15712345678", "UPS|3 Day|1Z999AA15712345678|999AA1")>
+    <InlineData("1Z999AA10323456788", "UPS|Ground|1Z999AA10323456788|999AA1")>
+    <InlineData("1Z999AA18012345678", "UPS|Inter- national|1Z999AA18012345678|999AA1")>
+    <InlineData("S1234567890", "UPS|2nd Day|S1234567890|")>
+    <InlineData("k1234567890", "UPS|Inter- national|k1234567890|")>
+    <InlineData("1234567890120600", "FedEx|2nd Day|123456789012|")>
+    <InlineData("9622001900000000000000", "FedEx|Ground|9622001900000000000000|")>
+    <InlineData("12345678901234569876543210980200", "FedEx|Next Day|987654321098|")>
+    <InlineData("123456789012349876543210980601", "FedEx|2nd Day|987654321098|")>
+    <InlineData("1000000001234567890900123456789012", "FedEx|Next Day|123456789012|1234567890")>
+    <InlineData("Q12345678", "DHL|Ground|Q12345678|")>
+    <InlineData("1234567890", "DHL|Inter- national|1234567890|")>
+    <InlineData("12345678993ABCDEFGHIJK000000000000", "Puro lator|Ground|ABCDEFGHIJK|")>
+    <InlineData("1234567890102031234567800000000000", "Puro lator|Ground|ABC123456780|")>
+    <InlineData("ABCDEFGHIJKLMNO", "||ABCDEFGHIJKLMNO|")>
+    Public Sub TrackingNumbersAreParsedToCarrierAndService(ByVal number As String, ByVal expected As String)
+        NewDataFolder()
+        Dim result As String = Nothing
+        Dialogs.Launch(0, Sub(f) result = Parsed(f, number))
+        Assert.Equal(expected, result)
+    End Sub
+    ''' <summary>Add refuses an entry with its reasons: a blank form quietly, then too long a number, the store's own shipper number, a received package without a customer.</summary>
+    <Fact>
+    Public Sub AddTellsWhatTheEntryLacks()
+        Dim ars As String = Path.Combine(NewDataFolder(), "ARS.MDB")
+        Dim messages As New List(Of String)
+        Dialogs.Launch(0, Sub(f)
+                              Mouse(Find(Of Button)(f, "btnAdd"), "OnMouseClick")
+                              For Each number As String In {New String("A"c, 51), "1Z4W8X260312345678"}
+                                  Scan(f, number)
+                                  Mouse(Find(Of Button)(f, "btnAdd"), "OnMouseClick")
+                              Next
+                              Find(Of RadioButton)(f, "radReceiving").Checked = True
+                              Scan(f, "1Z999AA10323456788")
+                              Mouse(Find(Of Button)(f, "btnAdd"), "OnMouseClick")
+                          End Sub, Reply(messages, "OK"), Reply(messages, "OK"), Reply(messages, "OK"))
+        Assert.Equal({"Tracking number too long - maximum length = 50" & vbCrLf & "Carrier not selected" & vbCrLf & "Service not selected for Drop Off",
+                      "You cannot enter packages bearing your own shipper number on this screen",
+                      "Customer not selected for Receiving"}, messages.Select(Function(m) m.Replace("Please complete data entry. " & vbNewLine, "")))
+        Assert.Equal(0, CInt(Execute(ars, "SELECT (SELECT COUNT(*) FROM ARSPackages) + COUNT(*) FROM ReceivingPackageTbl")))
+    End Sub
+
+    ''' <summary>A start date alone is that whole day; a range runs to the end of its last day; no dates is everything.</summary>
+    <Fact>
+    Public Sub DateFiltersTakeWholeDays()
+        NewDataFolder()
+        AddDropOff("EARLY", Today)
+        AddDropOff("LATE", Today.AddMinutes(24 * 60 - 1))
+        AddDropOff("EVE", Today.AddSeconds(-1))
+        AddDropOff("OLD", Today.AddDays(-3).AddHours(12))
+        Dim package As New DropOffPackage
+        Using conn As New OdbcConnection(package.ConnString)
+            conn.Open()
+            Dim found = Function(first As Date, last As Date)
+                            Dim names As New List(Of String)
+                            Using reader As ReSource.Common.SafeDataReader = package.GetFromDb(conn, "", "", first, last)
+                                While reader.Read
+                                    names.Add(reader.GetString("TrackNo"))
+                                End While
+                            End Using
+                            Return names
+                        End Function
+            Assert.Equal({"EARLY", "LATE"}, found(Today, Nothing))
+            Assert.Equal({"OLD", "EVE"}, found(Today.AddDays(-3), Today.AddDays(-1)))
+            Assert.Equal({"OLD", "EVE", "EARLY", "LATE"}, found(Nothing, Nothing))
+        End Using
+    End Sub
+
+    ''' <summary>Delete wants a selected package, and refuses reported ones, telling the clerk once however many are selected.</summary>
+    <Fact>
+    Public Sub ReportedDropOffsAreNotDeleted()
+        Dim ars As String = Path.Combine(NewDataFolder(), "ARS.MDB")
+        AddDropOff("REPORTED01", Now, reported:=True)
+        AddDropOff("REPORTED02", Now, reported:=True)
+        Dim messages As New List(Of String)
+        Dialogs.Launch(0, Sub(f)
+                              Grid(f).ClearSelection()
+                              Click(f, "btnDelete")
+                              Grid(f).SelectAll()
+                              Click(f, "btnDelete")
+                          End Sub, Reply(messages, "OK"), Reply(messages, "OK"))
+        Assert.Equal({"You must highlight a package before you can delete it.", "You may not delete packages that have already been picked up by the carrier."}, messages)
+        Assert.Equal(2, CInt(Execute(ars, "SELECT COUNT(*) FROM ARSPackages")))
+    End Sub
 End Class
