@@ -26,7 +26,7 @@ Module Notepad
         Dim menu As New MenuStrip
         menu.Items.Add(fileMenu)
         window.Controls.Add(menu)
-        ' Mono does not run menu shortcuts, so the editor takes Ctrl+S itself.
+        ' Under Mono the menu item's shortcut does not reach it from the text box, so the editor takes Ctrl+S itself.
         AddHandler editor.KeyDown, Sub(sender, e) If e.KeyData = (Keys.Control Or Keys.S) Then save()
         AddHandler window.Shown, Sub() editor.Select(0, 0)
         AddHandler window.FormClosing,
