@@ -455,7 +455,7 @@ Partial Public Class FormDropOff
         'Open the note file and find the note for the highlighted package.
         Dim ShellCount As Integer = 0
         Dim PrevNumLockState = My.Computer.Keyboard.NumLock
-        Dim path As String = POSSetup.Datapath & "\ReceivingNotes.txt"
+        Dim path As String = IO.Path.Combine(POSSetup.Datapath, "ReceivingNotes.txt")
         Dim Weight As Single
         Dim position As Integer
         Dim trackNo As String
