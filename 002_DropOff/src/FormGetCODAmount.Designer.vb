@@ -33,7 +33,7 @@ Partial Class FormGetCODAmount
         '
         'lblInstructions
         '
-        Me.lblInstructions.Size = New System.Drawing.Size(168, 16)
+        Me.lblInstructions.Size = New System.Drawing.Size(200, 17)
         Me.lblInstructions.Text = "Please Enter COD Amount:"
         '
         'NumericUpDown1

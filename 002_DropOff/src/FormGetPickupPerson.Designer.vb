@@ -27,7 +27,7 @@ Partial Class FormGetPickupPerson
         '
         'lblInstructions
         '
-        Me.lblInstructions.Size = New System.Drawing.Size(259, 32)
+        Me.lblInstructions.Size = New System.Drawing.Size(300, 34)
         Me.lblInstructions.Text = "Enter name of person picking up package " & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "and package pickup da" & _
             "te:"
         '
