@@ -159,15 +159,8 @@ Public Class JobsDropOff
         Assert.StartsWith("The package for Mary Jones, tracking number (1Z999AA10323456788), was picked up on ",
                           File.ReadAllText(Path.Combine(ReSourcePOS.POSData.Folder, "Receipts", "1.txt")))
     End Sub
-    ''' <summary>What the form makes of a scanned number on a fresh entry: carrier, service, the number kept and the shipper number.</summary>
-    Private Shared Function Parsed(ByVal f As FormDropOff, ByVal number As String) As String
-        ' Switching modes resets the entry, as after each Add.
-        Find(Of RadioButton)(f, "radReceiving").Checked = True
-        Find(Of RadioButton)(f, "radDropOff").Checked = True
-        Scan(f, number)
-        Return String.Join("|", Checked(f, "gbCarrier"), Checked(f, "gbService"), Find(Of TextBox)(f, "txtTrackingNum").Text, Find(Of TextBox)(f, "txtShipperNum").Text)
-    End Function
 
+    ''' <summary>Each carrier's number forms, scanned on a fresh entry: carrier, service, the number kept and the shipper number.</summary>
     <Theory>
     <InlineData("1Z999AA13812345678", "UPS|2nd Day|1Z999AA13812345678|999AA1")>
     <InlineData("1Z999AA15712345678", "UPS|3 Day|1Z999AA15712345678|999AA1")>
@@ -188,9 +181,13 @@ Public Class JobsDropOff
     Public Sub TrackingNumbersAreParsedToCarrierAndService(ByVal number As String, ByVal expected As String)
         NewDataFolder()
         Dim result As String = Nothing
-        Dialogs.Launch(0, Sub(f) result = Parsed(f, number))
+        Dialogs.Launch(0, Sub(f)
+                              Scan(f, number)
+                              result = String.Join("|", Checked(f, "gbCarrier"), Checked(f, "gbService"), Find(Of TextBox)(f, "txtTrackingNum").Text, Find(Of TextBox)(f, "txtShipperNum").Text)
+                          End Sub)
         Assert.Equal(expected, result)
     End Sub
+
     ''' <summary>Add refuses an entry with its reasons: a blank form quietly, then too long a number, the store's own shipper number, a received package without a customer.</summary>
     <Fact>
     Public Sub AddTellsWhatTheEntryLacks()
