@@ -10,6 +10,11 @@ Imports Xunit
 ''' test, as does an exception in an answer.
 ''' </summary>
 Public Module Dialogs
+    ''' <summary>Raises a mouse event the form acts on (Add on its click, Select Customer on the button's release), which PerformClick does not.</summary>
+    Public Sub Mouse(ByVal c As Control, ByVal onEvent As String, Optional ByVal button As MouseButtons = MouseButtons.Left)
+        GetType(Control).GetMethod(onEvent, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {New MouseEventArgs(button, 1, 0, 0, 0)})
+    End Sub
+
     Public Sub Answer(ByVal action As Action, ByVal ParamArray answers() As Action(Of Form))
         Watch(Of Form)(action, Nothing, answers)
     End Sub

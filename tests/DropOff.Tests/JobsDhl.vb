@@ -1,7 +1,6 @@
 Imports System.Diagnostics
 Imports System.IO
 Imports System.Net
-Imports System.Reflection
 Imports System.Text.RegularExpressions
 Imports System.Windows.Forms
 Imports Xunit
@@ -49,12 +48,7 @@ Public Class JobsDhl
         Find(Of NumericUpDown)(f, "NudPackages").Value = pieces
         Find(Of GroupBox)(f, "gbCarrier").Controls.OfType(Of RadioButton).Single(Function(b) b.Text = "DHL").Checked = True
         Find(Of GroupBox)(f, "gbService").Controls.OfType(Of RadioButton).Single(Function(b) b.Text = "Inter- national").Checked = True
-        MouseClick(Find(Of Button)(f, "btnAdd"))
-    End Sub
-
-    ''' <summary>Add and Close DHL act on a mouse click, which PerformClick does not raise.</summary>
-    Private Shared Sub MouseClick(ByVal b As Button)
-        GetType(Control).GetMethod("OnMouseClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(b, {New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0)})
+        Mouse(Find(Of Button)(f, "btnAdd"), "OnMouseClick")
     End Sub
 
     Private Shared Sub SelectOnly(ByVal f As FormDropOff, ByVal waybill As String)
@@ -105,7 +99,7 @@ Public Class JobsDhl
         Dialogs.Launch(3, Sub(f)
                               DropOffDhl(f, "4811224401", 1)
                               DropOffDhl(f, "4811224402", 2)
-                              MouseClick(Find(Of Button)(f, "btnCloseDHL"))
+                              Mouse(Find(Of Button)(f, "btnCloseDHL"), "OnMouseClick")
                               status = Find(Of TextBox)(f, "txtDHLStatus").Text
                           End Sub, Reply(messages, "Yes"))
         Assert.Equal({"3 Packages logged on DHL as ready for pickup. Do you wish to close out the pickup and print the report now?"}, messages)

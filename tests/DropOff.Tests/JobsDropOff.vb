@@ -15,11 +15,6 @@ Public Class JobsDropOff
         f.ActiveControl = Find(Of TextBox)(f, "txtShipperNum")
     End Sub
 
-    ''' <summary>Raises a mouse event the form acts on (Add on its click, Select Customer on the button's release), which PerformClick does not.</summary>
-    Private Shared Sub Mouse(ByVal c As Control, ByVal onEvent As String)
-        GetType(Control).GetMethod(onEvent, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0)})
-    End Sub
-
     Private Shared Function Grid(ByVal f As FormDropOff) As DataGridView
         Return Find(Of DataGridView)(f, "DataGridView1")
     End Function

@@ -1,5 +1,4 @@
 Imports System.IO
-Imports System.Reflection
 Imports System.Windows.Forms
 Imports Xunit
 
@@ -43,8 +42,7 @@ Public Class JobsHost
         NewDataFolder()
         Dim onScreen As New List(Of String)
         Dim pressed = Sub(f As FormDropOff, button As MouseButtons)
-                          Dim selectCustomer As Button = Find(Of Button)(f, "btnSelectCust")
-                          GetType(Control).GetMethod("OnMouseUp", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(selectCustomer, {New MouseEventArgs(button, 1, 0, 0, 0)})
+                          Mouse(Find(Of Button)(f, "btnSelectCust"), "OnMouseUp", button)
                           onScreen.Add(Find(Of TextBox)(f, "txtCustName").Text & " " & Find(Of TextBox)(f, "txtCustPhone").Text)
                       End Sub
         Assert.Equal(3, Dialogs.Launch(2, Sub(f)
