@@ -32,11 +32,16 @@ namespace ReSource.Tests
 		}
 
 		[Theory]
-		[InlineData(5, 30, 8, 0, 60)]   // a start before opening counts from opening
-		[InlineData(9, 0, 8, 0, 0)]     // an end before the start counts nothing
-		public void BusinessMinutesRules(int H1, int M1, int H2, int M2, int Expected)
+		[InlineData(3, 5, 30, 3, 8, 0, 60)]    // a start before opening counts from opening
+		[InlineData(3, 9, 0, 3, 8, 0, 0)]      // an end before the start counts nothing
+		[InlineData(3, 17, 30, 4, 7, 0, 0)]    // a start in the closing hour moves to the next opening
+		[InlineData(6, 15, 0, 6, 17, 45, 120)] // an end in the closing hour comes back to closing
+		[InlineData(7, 17, 30, 10, 8, 0, 240)] // Friday after closing: Saturday 9-12 and Monday 7-8
+		[InlineData(8, 12, 30, 10, 8, 0, 60)]  // Saturday after closing: Monday 7-8 only
+		public void BusinessMinutesRules(int D1, int H1, int M1, int D2, int H2, int M2, int Expected)
 		{
-			Assert.Equal(Expected, BusinessTime.CalculateBusinessMinutes(new DateTime(2024, 6, 3, H1, M1, 0), new DateTime(2024, 6, 3, H2, M2, 0)));
+			// June 2024: Monday the 3rd to Monday the 10th
+			Assert.Equal(Expected, BusinessTime.CalculateBusinessMinutes(new DateTime(2024, 6, D1, H1, M1, 0), new DateTime(2024, 6, D2, H2, M2, 0)));
 		}
 
 		[Fact]
