@@ -1,4 +1,3 @@
-Imports System.Data.Odbc
 Imports System.IO
 Imports System.Reflection
 Imports System.Windows.Forms
@@ -66,7 +65,7 @@ Public Class JobsDropOff
         Assert.EndsWith("Garcia" & vbTab & vbTab & "2175550103" & vbTab & vbTab & vbTab & "0" & vbTab & "0", File.ReadAllLines(Path.Combine(ReSourcePOS.POSData.Folder, "Customers.txt"))(3))
     End Sub
 
-    ''' <summary>D5: of two selected drop-offs, the one not yet reported is deleted; the reported one is kept and the clerk told why.</summary>
+    ''' <summary>D5: Delete wants a selected package; of two selected drop-offs, the one not yet reported is deleted; the reported one is kept and the clerk told why.</summary>
     <Fact>
     Public Sub D5_OnlyUnreportedDropOffsAreDeleted()
         Dim ars As String = Path.Combine(NewDataFolder(), "ARS.MDB")
@@ -75,11 +74,13 @@ Public Class JobsDropOff
         Dim messages As New List(Of String)
         Dim left As String() = Nothing
         Dialogs.Launch(0, Sub(f)
+                              Grid(f).ClearSelection()
+                              Click(f, "btnDelete")
                               Grid(f).SelectAll()
                               Click(f, "btnDelete")
                               left = Shown(f)
-                          End Sub, Reply(messages, "OK"))
-        Assert.Equal({"You may not delete packages that have already been picked up by the carrier."}, messages)
+                          End Sub, Reply(messages, "OK"), Reply(messages, "OK"))
+        Assert.Equal({"You must highlight a package before you can delete it.", "You may not delete packages that have already been picked up by the carrier."}, messages)
         Assert.Equal({"123456789012"}, left)
         Assert.Equal("123456789012", Execute(ars, "SELECT TrackNo FROM ARSPackages"))
         Assert.Equal(1, CInt(Execute(ars, "SELECT COUNT(*) FROM ARSPackages")))
@@ -89,7 +90,8 @@ Public Class JobsDropOff
     <Fact>
     Public Sub D6_PackagesAreBrowsed()
         NewDataFolder()
-        AddDropOff("T0DAY00001", Today.AddHours(9))
+        ' The day's last minute: today's view and the range must reach the end of their last day.
+        AddDropOff("T0DAY00001", Today.AddMinutes(24 * 60 - 1))
         AddDropOff("5DAYS00002", Today.AddDays(-5))
         AddDropOff("40DAYS0003", Today.AddDays(-40))
         AddReceived("RECEIVED04", Now)
@@ -202,48 +204,5 @@ Public Class JobsDropOff
                       "You cannot enter packages bearing your own shipper number on this screen",
                       "Customer not selected for Receiving"}, messages.Select(Function(m) m.Replace("Please complete data entry. " & vbNewLine, "")))
         Assert.Equal(0, CInt(Execute(ars, "SELECT (SELECT COUNT(*) FROM ARSPackages) + COUNT(*) FROM ReceivingPackageTbl")))
-    End Sub
-
-    ''' <summary>A start date alone is that whole day; a range runs to the end of its last day; no dates is everything.</summary>
-    <Fact>
-    Public Sub DateFiltersTakeWholeDays()
-        NewDataFolder()
-        AddDropOff("EARLY", Today)
-        AddDropOff("LATE", Today.AddMinutes(24 * 60 - 1))
-        AddDropOff("EVE", Today.AddSeconds(-1))
-        AddDropOff("OLD", Today.AddDays(-3).AddHours(12))
-        Dim package As New DropOffPackage
-        Using conn As New OdbcConnection(package.ConnString)
-            conn.Open()
-            Dim found = Function(first As Date, last As Date)
-                            Dim names As New List(Of String)
-                            Using reader As ReSource.Common.SafeDataReader = package.GetFromDb(conn, "", "", first, last)
-                                While reader.Read
-                                    names.Add(reader.GetString("TrackNo"))
-                                End While
-                            End Using
-                            Return names
-                        End Function
-            Assert.Equal({"EARLY", "LATE"}, found(Today, Nothing))
-            Assert.Equal({"OLD", "EVE"}, found(Today.AddDays(-3), Today.AddDays(-1)))
-            Assert.Equal({"OLD", "EVE", "EARLY", "LATE"}, found(Nothing, Nothing))
-        End Using
-    End Sub
-
-    ''' <summary>Delete wants a selected package, and refuses reported ones, telling the clerk once however many are selected.</summary>
-    <Fact>
-    Public Sub ReportedDropOffsAreNotDeleted()
-        Dim ars As String = Path.Combine(NewDataFolder(), "ARS.MDB")
-        AddDropOff("REPORTED01", Now, reported:=True)
-        AddDropOff("REPORTED02", Now, reported:=True)
-        Dim messages As New List(Of String)
-        Dialogs.Launch(0, Sub(f)
-                              Grid(f).ClearSelection()
-                              Click(f, "btnDelete")
-                              Grid(f).SelectAll()
-                              Click(f, "btnDelete")
-                          End Sub, Reply(messages, "OK"), Reply(messages, "OK"))
-        Assert.Equal({"You must highlight a package before you can delete it.", "You may not delete packages that have already been picked up by the carrier."}, messages)
-        Assert.Equal(2, CInt(Execute(ars, "SELECT COUNT(*) FROM ARSPackages")))
     End Sub
 End Class

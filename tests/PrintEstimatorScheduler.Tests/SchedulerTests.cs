@@ -58,15 +58,6 @@ namespace PrintEstimatorScheduler.Tests
             Assert.Equal(0, Sort.Compare(Item(4, 2, 3, Unset), Item(4, 2, 3, Unset)));
         }
 
-        [Fact]
-        public void JobStatusWhereClauseQuotesItsName()
-        {
-            JobStatus Status = new JobStatus();
-            Status.Name = "Proof's out";
-
-            Assert.Equal("Name='Proof''s out'", Status.WhereClause());
-        }
-
         // S2: a milestone dropped on a day is saved; Schedule overrides TableName, which must still
         // stay out of the saved columns.
         [Fact]

@@ -2,6 +2,7 @@ using System;
 using System.Data.Common;
 using System.Data.Odbc;
 using System.IO;
+using System.Linq;
 using System.Text.RegularExpressions;
 using ReSource.Database;
 
@@ -18,10 +19,14 @@ namespace ReSource.Tests
 
 		public OdbcDB(string ConnectionString) : base(ConnectionString) { }
 
+		/// <summary>SQLite's ODBC driver, looked for as stubs/jetodbc/build.sh does, on any architecture.</summary>
+		static readonly string SQLiteDriver = Directory.GetDirectories("/usr/lib").Append("/usr/lib")
+			.Select(Dir => Path.Combine(Dir, "odbc", "libsqlite3odbc.so")).First(System.IO.File.Exists);
+
 		public static OdbcDB NewFile(params string[] CreateStatements)
 		{
 			string File = Path.Combine(Path.GetTempPath(), "resource-tests-" + Guid.NewGuid().ToString("N") + ".db");
-			OdbcDB Db = new OdbcDB("Driver=/usr/lib/x86_64-linux-gnu/odbc/libsqlite3odbc.so;Database=" + File);
+			OdbcDB Db = new OdbcDB("Driver=" + SQLiteDriver + ";Database=" + File);
 			foreach (string Create in CreateStatements)
 				Db.InsertUpdateDelete(Create);
 			return Db;

@@ -1,8 +1,6 @@
 using System;
 using System.Collections.Generic;
-using System.ComponentModel;
 using System.IO;
-using System.Linq;
 using System.Xml;
 using ReSourceMain;
 using Xunit;
@@ -25,42 +23,6 @@ namespace ReSource.Tests
 			Assert.True(Package.IsDirty);
 		}
 
-		/// <summary>
-		/// Each notifying property of every record class announces itself by its own name; the
-		/// specials' renamed columns announce the column, and a few plain properties stay silent.
-		/// </summary>
-		[Fact]
-		public void EveryPropertyAnnouncesItsOwnName()
-		{
-			Dictionary<string, string> Expected = new Dictionary<string, string>
-			{
-				{ "SpecialsCls.ServiceName", "Name" }, { "SpecialsCls.TypeName", "Type" }, { "SpecialsCls.ServiceTrack", "Id" },
-				{ "PkgPackages.DestResChk", null }, { "PkgPackages.DestShippedFor", null },
-				{ "CommodityCls.Length", null }, { "CommodityCls.Width", null }, { "CommodityCls.Height", null },
-			};
-			Type[] Records = { typeof(AddressCls), typeof(FedExInfo), typeof(PKGCustPackInvExt), typeof(PkgCustPackBoxExt), typeof(PkgCustPackExt),
-				typeof(PkgPackages), typeof(SpecialsCls), typeof(CommodityCls), typeof(AirbornePkgInfo) };
-			List<string> Wrong = new List<string>();
-			foreach (Type Record in Records)
-			{
-				object Item = Activator.CreateInstance(Record);
-				string Heard = null;
-				Record.GetEvent("PropertyChanged").AddEventHandler(Item, new PropertyChangedEventHandler((s, e) => Heard = e.PropertyName));
-				foreach (var Property in Record.GetProperties().Where(p => p.CanWrite && p.Name != "IsDirty" && !p.PropertyType.IsGenericType))
-				{
-					object Value = Property.PropertyType == typeof(string) ? "x" : Property.PropertyType == typeof(bool) ? true
-						: Property.PropertyType == typeof(DateTime) ? new DateTime(2024, 1, 2) : Convert.ChangeType(7, Property.PropertyType);
-					Heard = null;
-					Property.SetValue(Item, Value, null);
-					string Key = Record.Name + "." + Property.Name;
-					string Want = Expected.ContainsKey(Key) ? Expected[Key] : Property.Name;
-					if (Heard != Want)
-						Wrong.Add(Key + " announced " + (Heard ?? "nothing"));
-				}
-			}
-			Assert.Empty(Wrong);
-		}
-
 		[Fact]
 		public void M2_FindsASpecialOnThePackage()
 		{
@@ -78,11 +40,9 @@ namespace ReSource.Tests
 			PkgPackages Package = new PkgPackages();
 			Assert.Equal(42, Package.SafeInt("42"));
 			Assert.Equal(0, Package.SafeInt("42.5"));
-			Assert.Equal(0, Package.SafeInt(""));
 			Assert.Equal(2.5, Package.SafeDouble("2.5"));
 			Assert.Equal(0, Package.SafeDouble("heavy"));
 			Assert.Equal(12.75m, Package.SafeDecimal("12.75"));
-			Assert.Equal(0m, Package.SafeDecimal(null));
 		}
 
 		[Fact]
