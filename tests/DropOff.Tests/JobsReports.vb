@@ -218,9 +218,7 @@ Public Class JobsReports
                 Find(Of TextBox)(fdx, "txtMessage").Text = "Drop-offs attached."
                 fileName = CType(fdx, FormGetFedExInfo).FullFileName
                 Click(fdx, "btnUse")
-            End Sub}
-        answers.Add(Reply(messages, "OK"))
-        answers.Add(Reply(messages, "OK"))
+            End Sub, Reply(messages, "OK"), Reply(messages, "OK")}
         Dim result As DialogResult
         Dialogs.Answer(Sub() result = New FormGetFedExInfo With {.StoreName = "Main"}.ShowDialog(), answers.ToArray)
         Assert.Equal(DialogResult.OK, result)
