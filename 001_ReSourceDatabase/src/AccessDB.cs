@@ -92,7 +92,7 @@ namespace ReSource.Database
         /// <returns>A DbParameter from the connection object with the Name and Value applied as desired.</returns>
         public override DbParameter GetParameter(string Name, object Value)
         {
-            return new OleDbParameter(Name, Value);
+            return new OleDbParameter(Name, Value ?? DBNull.Value);
         }
 
         public override int Insert(string Table, SerializableDictionary<string, object> Values)
@@ -107,7 +107,7 @@ namespace ReSource.Database
                 bool bHaveDate = false;
                 foreach (object checkValue in Values.Values)
                 {
-                    if (checkValue.GetType() == typeof(System.DateTime))
+                    if (checkValue is System.DateTime)
                     {
                         bHaveDate = true;
                         break;
@@ -129,7 +129,7 @@ namespace ReSource.Database
                         {
                             Columns += TempKeyValue.Key + ",";
 
-                            if (TempKeyValue.Value.GetType() != typeof(System.DateTime))
+                            if (!(TempKeyValue.Value is System.DateTime))
                             {
                                 Data += this.ParameterCharacter + TempKeyValue.Key + ",";
 
@@ -138,12 +138,12 @@ namespace ReSource.Database
                             }
                             else
                             {
-                                Data += "#" + ((DateTime)TempKeyValue.Value).ToString("yyyy-MM-dd HH:mm:ss") + "#,";
+                                Data += "#" + ((DateTime)TempKeyValue.Value).ToString("yyyy-MM-dd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) + "#,";
                             }
                         }
 
                         // Remove last comma added
-                        if (Params.Count > 0)
+                        if (Values.Count > 0)
                         {
                             Columns = Columns.Substring(0, Columns.Length - 1);
                             Data = Data.Substring(0, Data.Length - 1);
@@ -166,11 +166,14 @@ namespace ReSource.Database
                             {
                                 iToReturn = SQLCmd.ExecuteNonQuery();
                             }
-                            catch
+                            catch (Exception Ex)
                             {
-                                // empty catch since this should be handled by a ChangeSet and not on a single object level....
+                                // Keep the error for the caller, who sees no rows affected
+                                this._Errors.Add(Ex.Message);
                                 iToReturn = 0;
                             }
+
+                            SQLCmd.Dispose();
                         }
 
                         // Shut Down Database Connection
@@ -198,7 +201,7 @@ namespace ReSource.Database
                 bool bHaveDate = false;
                 foreach (object checkValue in Values.Values)
                 {
-                    if (checkValue.GetType() == typeof(System.DateTime))
+                    if (checkValue is System.DateTime)
                     {
                         bHaveDate = true;
                         break;
@@ -218,7 +221,7 @@ namespace ReSource.Database
                         // Loop through values for parameters and SQL command
                         foreach (KeyValuePair<string, object> TempKeyValue in Values)
                         {
-                            if (TempKeyValue.Value.GetType() != typeof(System.DateTime))
+                            if (!(TempKeyValue.Value is System.DateTime))
                             {
                                 SQLStatement += TempKeyValue.Key + "=" + this.ParameterCharacter + TempKeyValue.Key + ",";
 
@@ -227,12 +230,12 @@ namespace ReSource.Database
                             }
                             else
                             {
-                                SQLStatement += TempKeyValue.Key + "= #" + ((DateTime)TempKeyValue.Value).ToString("yyyy-MM-dd HH:mm:ss") + "#,";
+                                SQLStatement += TempKeyValue.Key + "= #" + ((DateTime)TempKeyValue.Value).ToString("yyyy-MM-dd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) + "#,";
                             }
                         }
 
                         // Remove last comma added
-                        if (Params.Count > 0)
+                        if (Values.Count > 0)
                         {
                             SQLStatement = SQLStatement.Substring(0, SQLStatement.Length - 1);
 
@@ -257,11 +260,14 @@ namespace ReSource.Database
                             {
                                 iToReturn = SQLCmd.ExecuteNonQuery();
                             }
-                            catch
+                            catch (Exception Ex)
                             {
-                                // empty catch since this should be handled by a ChangeSet and not on a single object level....
+                                // Keep the error for the caller, who sees no rows affected
+                                this._Errors.Add(Ex.Message);
                                 iToReturn = 0;
                             }
+
+                            SQLCmd.Dispose();
                         }
 
                         // Shut Down Database Connection

@@ -172,8 +172,9 @@ namespace ReSource.Database
                 }
                 catch
                 {
-                    // Ignore here, sometimes we're just going to fail on a write due to the protected read/write members
-                    // set values to Public since it'll read all attributes in the base class....
+                    // The value could not be written to the property (e.g. a type that does not fit), keep loading
+                    // the others but report the failure
+                    successfull = false;
                 }
             }
 

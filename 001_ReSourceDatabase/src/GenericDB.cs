@@ -134,7 +134,7 @@ namespace ReSource.Database
         {
             get
             {
-                return _Errors.Last();
+                return _Errors.LastOrDefault();
             }
         }
 
@@ -213,7 +213,7 @@ namespace ReSource.Database
         /// <returns>Will always return true unless it can't get a connection to the database</returns>
         public virtual bool SelectStart(DbCommand SQLCmd)
         {
-            bool Successful = true;
+            bool Successful = false;
 
             // Must have something to work with
             if (SQLCmd != null)
@@ -234,10 +234,11 @@ namespace ReSource.Database
                         this._Reader = SQLCmd.ExecuteReader();
                         Successful = true;
                     }
-                    catch
+                    catch (Exception Ex)
                     {
                         // Select failed for some reason....
                         Successful = false;
+                        this._Errors.Add(Ex.Message);
 
                         // Close up shop
                         this.Close();
@@ -397,9 +398,10 @@ namespace ReSource.Database
                 {
                     Result = SQLCmd.ExecuteNonQuery();
                 }
-                catch
+                catch (Exception Ex)
                 {
-                    // empty catch since this should be handled by a ChangeSet and not on a single object level....
+                    // Keep the error for the caller, who sees no rows affected
+                    this._Errors.Add(Ex.Message);
                     Result = 0;
                 }
 
@@ -460,9 +462,10 @@ namespace ReSource.Database
                     {
                         Result = SQLCmd.ExecuteNonQuery();
                     }
-                    catch
+                    catch (Exception Ex)
                     {
-                        // empty catch since this should be handled by a ChangeSet and not on a single object level....
+                        // Keep the error for the caller, who sees no rows affected
+                        this._Errors.Add(Ex.Message);
                         Result = 0;
                     }
                 }
@@ -526,9 +529,10 @@ namespace ReSource.Database
                     {
                         Result = SQLCmd.ExecuteNonQuery();
                     }
-                    catch
+                    catch (Exception Ex)
                     {
-                        // empty catch since this should be handled by a ChangeSet and not on a single object level....
+                        // Keep the error for the caller, who sees no rows affected
+                        this._Errors.Add(Ex.Message);
                         Result = 0;
                     }
                 }

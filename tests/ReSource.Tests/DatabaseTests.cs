@@ -1,3 +1,4 @@
+using System;
 using System.Collections.Generic;
 using System.Data;
 using System.Data.Common;
@@ -72,6 +73,19 @@ namespace ReSource.Tests
 			Assert.Equal("Acme Ltd", DataObject.FromXmlDocument<Customer>(Loaded.ToXmlDocument()).Name);
 			Assert.True(Loaded.DeleteObject(Db));
 			Assert.Null(Db.SelectAll("SELECT * FROM Customer"));
+			Assert.False(new Customer().LoadObject(new SerializableDictionary<string, object> { { "CustId", "one" }, { "Name", "Acme" } }));
+		}
+
+		[Fact]
+		public void AccessWritesDatesAndNulls()
+		{
+			OdbcDB Db = OdbcDB.NewFile("CREATE TABLE Visit (Seen TIMESTAMP, Note VARCHAR(50))");
+			DateTime Seen = new DateTime(2024, 6, 3, 10, 30, 0);
+			Assert.Equal(1, Db.Insert("Visit", new SerializableDictionary<string, object> { { "Seen", Seen } }));
+			Assert.Equal(1, Db.Update("Visit", new SerializableDictionary<string, object> { { "Seen", Seen.AddDays(1) } }, ""));
+			Assert.Equal(1, Db.Insert("Visit", new SerializableDictionary<string, object> { { "Note", null }, { "Seen", Seen } }));
+			Assert.Equal(2, Db.Update("Visit", new SerializableDictionary<string, object> { { "Note", null } }, ""));
+			Assert.Equal(new object[] { Seen.AddDays(1), null }, Db.SelectAll("SELECT Seen, Note FROM Visit ORDER BY Seen DESC")[0].Values);
 		}
 
 		[Fact]
@@ -108,6 +122,7 @@ namespace ReSource.Tests
 		public void FailuresGiveEmptyResults()
 		{
 			OdbcDB Db = OdbcDB.NewFile(CustomerTable);
+			Assert.Null(Db.LastError);
 			Assert.Null(Db.SelectAll("SELECT * FROM Missing"));
 			Assert.Equal(0, Db.InsertUpdateDelete("DELETE FROM Missing"));
 			Assert.Equal(0, Db.Insert("Missing", Row(1, "Acme")));

@@ -9,13 +9,13 @@ using ReSource.Database;
 namespace ReSource.Tests
 {
 	/// <summary>
-	/// Test helper: a GenericDB over ODBC, the way AccessDB is one over OleDb (which Mono lacks), on
-	/// a new SQLite file, so GenericDB's own statements run against a real database. Like Access,
-	/// the driver binds parameters by position: each @Name becomes a ? marker.
+	/// Test helper: an AccessDB over ODBC in place of OleDb (which Mono lacks), on a new SQLite file,
+	/// so AccessDB's and GenericDB's own statements run against a real database. Like Access, the
+	/// driver binds parameters by position: each @Name becomes a ? marker; a #date# is a text literal.
 	/// </summary>
-	class OdbcDB : GenericDB
+	class OdbcDB : AccessDB
 	{
-		protected OdbcConnection _Conn;
+		protected new OdbcConnection _Conn;
 
 		public OdbcDB(string ConnectionString) : base(ConnectionString) { }
 
@@ -55,12 +55,12 @@ namespace ReSource.Tests
 
 		public override DbCommand GetCommand(string SQLStatement)
 		{
-			return new OdbcCommand(Regex.Replace(SQLStatement, @"@\w+", "?"), _Conn);
+			return new OdbcCommand(Regex.Replace(Regex.Replace(SQLStatement, @"@\w+", "?"), "#([^#]*)#", "'$1'"), _Conn);
 		}
 
 		public override DbParameter GetParameter(string Name, object Value)
 		{
-			return new OdbcParameter(Name, Value);
+			return new OdbcParameter(Name, Value ?? DBNull.Value);
 		}
 	}
 }
