@@ -255,6 +255,7 @@ namespace ReSource.SelectCustomer
 			catch (Exception ex)
 			{
 				ErrMsg.ShowError(ex, Convert.ToString(MethodBase.GetCurrentMethod()));
+				QReturn = -1;
 			}
 
 			return QReturn;
