@@ -100,7 +100,7 @@ Public Class DropOffCom
                 cmd.Connection.Open()
                 ' Stores the current time, so later calls skip verification until a newer assembly
                 ' is installed.
-                cmd.CommandText = "INSERT INTO VerificationTbl VALUES (#" & Date.Now.ToString & "#)"
+                cmd.CommandText = "INSERT INTO VerificationTbl VALUES (#" & Date.Now.ToString(Globalization.CultureInfo.InvariantCulture) & "#)"
                 cmd.ExecuteNonQuery()
                 cmd.Connection.Close()
                 cmd.Dispose()

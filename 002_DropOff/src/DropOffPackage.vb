@@ -118,7 +118,7 @@ Public Class DropOffPackage
         Try
 
             ' The extra columns follow CustomerID, hence the leading comma.
-            dr = MyBase.GetFromDb(conn, ", ReportedToCarrier, Weight, NumberofPackages, DateReported", "", minDate, maxDate)
+            dr = MyBase.GetFromDb(conn, ", ReportedToCarrier, Weight, NumberofPackages, DateReported", whereCondition, minDate, maxDate)
         Catch ex As Exception
             ErrorHandler.ShowError(ex, MethodBase.GetCurrentMethod)
         End Try

@@ -223,9 +223,9 @@ Public MustInherit Class DropOffReceivingPackage
         Try
 
             ' A zero minDate means no date filter at all, and maxDate is then ignored. Dates go in
-            ' as Access #...# literals using the default Date-to-String conversion.
+            ' as Access #...# literals in the invariant culture's month/day/year form.
             If minDate <> #12:00:00 AM# Then
-                BuildWhere = TableName & ".[Date] >= #" & minDate & "#"
+                BuildWhere = TableName & ".[Date] >= #" & minDate.ToString(Globalization.CultureInfo.InvariantCulture) & "#"
 
                 ' With only minDate given, both bounds come from that one day; e.g. minDate 3/5
                 ' gives the range 3/5 through EndDay(3/5).
@@ -234,7 +234,7 @@ Public MustInherit Class DropOffReceivingPackage
                 End If
                 maxDate = DateFunctions.EndDay(maxDate)
 
-                BuildWhere &= " AND " & TableName & ".[Date] <= #" & maxDate & "#"
+                BuildWhere &= " AND " & TableName & ".[Date] <= #" & maxDate.ToString(Globalization.CultureInfo.InvariantCulture) & "#"
             End If
 
             If additionalWhere.Length > 0 Then

@@ -292,11 +292,12 @@ Partial Public Class FormDropOff
     End Sub
 
     Private Sub txtTrackingNum_Leave(ByVal sender As Object, ByVal e As EventArgs) Handles txtTrackingNum.Leave
+        ' The flag stops this handler from running again while it is already busy. Moving
+        ' focus, DoEvents and the pickup dialog can raise Leave again. Finally clears the flag
+        ' even when an error is shown; the early exit stays outside the Try, so it leaves the
+        ' busy call's flag set.
+        If IsProcessingLeaving <> 0 Then Exit Sub
         Try
-            ' The flag stops this handler from running again while it is already busy. Moving
-            ' focus, DoEvents and the pickup dialog can raise Leave again. Finally clears the flag
-            ' even when an error is shown.
-            If IsProcessingLeaving <> 0 Then Exit Sub
             IsProcessingLeaving = 1
             txtTrackingNum.Multiline = False
             txtTrackingNum.AcceptsReturn = False

@@ -44,8 +44,9 @@ Partial Public Class FormDropOff
         Try
             Dim dataGrid As DataGridView = CType(sender, DataGridView)
 
-            ' CurrentCell is read only when the grid has rows.
-            If dataGrid.Rows.Count > 0 Then
+            ' CurrentCell is read only when the grid has rows, and only for a click on a cell (a
+            ' header click has row index -1 and leaves the current cell as it was).
+            If dataGrid.Rows.Count > 0 And e.RowIndex >= 0 Then
                 Dim rowIndex As Integer = dataGrid.CurrentCell.RowIndex
                 Dim colIndex As Short = dataGrid.CurrentCell.ColumnIndex
 
@@ -265,7 +266,7 @@ Partial Public Class FormDropOff
             Dim sql As String = "UPDATE " & p.TableName & vbNewLine & _
                                 "SET ReportedToCarrier = 1 " & vbNewLine & _
                                 "WHERE Carrier = " & carrierID.ToString & vbNewLine & _
-                                "AND [Date] <= #" & manifestDate.ToString & _
+                                "AND [Date] <= #" & manifestDate.ToString(Globalization.CultureInfo.InvariantCulture) & _
                                 "#" & vbNewLine & _
                                 "AND ReportedToCarrier = False "
 

@@ -468,8 +468,8 @@ Partial Public Class FormDropOff
     End Function
 
     ''' <summary>
-    ''' Copies the drop-off inputs onto the package. A service must be selected, because its
-    ''' compensation values are read here.
+    ''' Copies the drop-off inputs onto the package. The compensation comes from the service when
+    ''' one is selected.
     ''' </summary>
     Private Sub FillInDropOff(package As DropOffPackage, ser As Service)
         Try
@@ -478,7 +478,7 @@ Partial Public Class FormDropOff
             package.Overweight = IIf(package.Weight >= GetHeavyWeight, 1, 0)
             ' Compensation follows the Heavy checkbox, independently of the weight threshold on
             ' the line above.
-            package.Compensation = IIf(chkHeavy.Checked, ser.OverweightCompensation, ser.Compensation)
+            If ser IsNot Nothing Then package.Compensation = If(chkHeavy.Checked, ser.OverweightCompensation, ser.Compensation)
             package.ReportedToCarrier = False
             package.NumberofPackages = NudPackages.Value
 

@@ -113,7 +113,7 @@ Partial Public Class FormDropOff
     '.. show entire day
     Private Sub DropOffReportAllToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Try
-            Dim date1 As Date = dtShowFrom.Value
+            Dim date1 As Date = dtShowFrom.Value.Date
             Dim date2 As New Date(dtShowTo.Value.Year, dtShowTo.Value.Month, dtShowTo.Value.Day)
             ' Moves the end date to the last second of the chosen day, so packages from that whole
             ' day are included. For example, 5 March 14:30 becomes 5 March 23:59:59.

@@ -572,7 +572,7 @@ Partial Public Class FormDropOff
                 ' further buttons are created.
                 If buttonCount > 5 Then
                     ErrorHandler.ShowError("Program error - not enough space to show carrier " & c.Name & " on the screen.", System.Reflection.MethodBase.GetCurrentMethod)
-                    Exit Sub
+                    Exit For
                 End If
                 Dim rb As New RadioButton
                 rb.Appearance = Appearance.Button
@@ -626,7 +626,7 @@ Partial Public Class FormDropOff
                 ' The limit and spacing match the carrier column: five services, 59 pixels apart.
                 If i > 5 Then
                     ErrorHandler.ShowError("Program error - not enough space to show service " & s.ButtonName & " on the screen.", System.Reflection.MethodBase.GetCurrentMethod)
-                    Exit Sub
+                    Exit For
                 End If
                 Dim rb As New RadioButton
                 rb.Appearance = Appearance.Button

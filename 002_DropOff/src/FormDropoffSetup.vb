@@ -62,7 +62,9 @@ Public Class FormDropoffSetup : Inherits BaseForms.BaseSaveCancel
 
     Private Sub GetNonDGVData()
         Try
-            txtUPSLocation.Text = data.Tables("Master").Select("CarrierName = 'UPS'")(0)("LinkToReportDropoff").ToString
+            ' A franchise without UPS has no link to show; the rest of the setup still loads.
+            Dim ups As DataRow() = data.Tables("Master").Select("CarrierName = 'UPS'")
+            If ups.Length > 0 Then txtUPSLocation.Text = ups(0)("LinkToReportDropoff").ToString
             setup.Fill()
             txtInventoryItem.Text = setup.InvCode
             txtPickupDisclaimer.Text = setup.PackagePickupDisclaimer

@@ -103,9 +103,9 @@ Public Class FormSelectMailbox
     ''' </summary>
     Private Sub SelectAndGo(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Try
-            Me.DialogResult = Windows.Forms.DialogResult.OK
             lstBoxes_SelectedIndexChanged(sender, e)
             If Use() Then
+                Me.DialogResult = Windows.Forms.DialogResult.OK
                 Me.Close()
             End If
         Catch ex As Exception

@@ -205,4 +205,56 @@ Public Class JobsDropOff
                       "Customer not selected for Receiving"}, messages.Select(Function(m) m.Replace("Please complete data entry. " & vbNewLine, "")))
         Assert.Equal(0, CInt(Execute(ars, "SELECT (SELECT COUNT(*) FROM ARSPackages) + COUNT(*) FROM ReceivingPackageTbl")))
     End Sub
+
+    ''' <summary>A Leave raised while an earlier one is still busy does nothing, however often it comes.</summary>
+    <Fact>
+    Public Sub LeavingTheTrackingBoxAgainWhileBusyDoesNothing()
+        NewDataFolder()
+        Dim carrier As String = Nothing
+        Dialogs.Launch(0, Sub(f)
+                              Dim busy As FieldInfo = GetType(FormDropOff).GetField("IsProcessingLeaving", BindingFlags.NonPublic Or BindingFlags.Instance)
+                              busy.SetValue(f, 1)
+                              For Each number As String In {Ups, Ups}
+                                  Scan(f, number)
+                              Next
+                              carrier = Checked(f, "gbCarrier")
+                              busy.SetValue(f, 0)
+                          End Sub)
+        Assert.Equal("", carrier)
+    End Sub
+
+    ''' <summary>Ctrl+X in the tracking box is the text box's cut, not a command of the screen.</summary>
+    <Fact>
+    Public Sub CutIsNoScreenCommand()
+        NewDataFolder()
+        Dim handled As Boolean = True
+        Dialogs.Launch(0, Sub(f)
+                              Dim track As TextBox = Find(Of TextBox)(f, "txtTrackingNum")
+                              f.ActiveControl = track
+                              Dim args As Object() = {System.Windows.Forms.Message.Create(track.Handle, &H100, New IntPtr(Keys.X), IntPtr.Zero), Keys.Control Or Keys.X}
+                              handled = GetType(Form).GetMethod("ProcessCmdKey", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, args)
+                          End Sub)
+        Assert.False(handled)
+    End Sub
+
+    ''' <summary>Past five carriers (the receiving-only Other among those left out), and past five services of a carrier, the clerk is told the rest do not fit; the five that do are shown.</summary>
+    <Fact>
+    Public Sub OnlyFiveCarriersAndServicesFit()
+        Dim ars As String = Path.Combine(NewDataFolder(), "ARS.MDB")
+        Execute(ars, "INSERT INTO ARSCarriers (ID, Name, LinkToReportDropoff, AutoReport, ReceivingOnly) VALUES (7, 'Vitran', '', 0, 0)",
+                "INSERT INTO ARSCarriers (ID, Name, LinkToReportDropoff, AutoReport, ReceivingOnly) VALUES (8, 'Wards', '', 0, 0)",
+                "INSERT INTO ServiceClassesTbl (ID, CarrierID, ServiceClassName, ButtonName, TinyName, Overweight, Compensation, OverweightCompensation) VALUES (13, 1, 'Saturday', 'Saturday', 'SAT', 0, 0, 0)")
+        Dim messages As New List(Of String)
+        Dim shown As New List(Of String)
+        Dialogs.Launch(0, Sub(f)
+                              Scan(f, Ups)
+                              For Each group As String In {"gbCarrier", "gbService"}
+                                  Dim box As GroupBox = Find(Of GroupBox)(f, group)
+                                  shown.Add(box.Visible & " " & String.Join(",", box.Controls.OfType(Of RadioButton).OrderBy(Function(b) b.Top).Select(Function(b) b.Text)))
+                              Next
+                          End Sub, Reply(messages, "OK"), Reply(messages, "OK"), Reply(messages, "OK"))
+        Assert.Equal({"True DHL,FedEx,Puro lator,UPS,Vitran", "True Next Day,2nd Day,3 Day,Ground,Inter- national"}, shown)
+        Assert.Equal({"Program error - not enough space to show carrier Wards on the screen.", "Attempted to hide or show the Other Carrier, but found no button with that label.",
+                      "Program error - not enough space to show service Saturday on the screen."}, messages.Select(Function(m) m.Split({vbCr, vbLf}, StringSplitOptions.None)(0)))
+    End Sub
 End Class

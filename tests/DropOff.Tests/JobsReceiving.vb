@@ -145,7 +145,7 @@ Public Class JobsReceiving
         Assert.Equal(mailed, Directory.Exists(Path.Combine(store, "Outbox")))
     End Sub
 
-    ''' <summary>A box without an address mails nobody; a carrier without services gives a subject without its name and no service line; a refused mail is reported.</summary>
+    ''' <summary>A double-click on no mailbox only asks for one; a box without an address mails nobody; a carrier without services gives a subject without its name and no service line; a refused mail is reported.</summary>
     <Fact>
     Public Sub MailRules()
         Dialogs.Launch(0, Sub(f)
@@ -153,7 +153,12 @@ Public Class JobsReceiving
                               Receive(f, "ABCD5678", "Other", 0)
                               File.WriteAllText(Path.Combine(store, "POS.ini"), File.ReadAllText(Path.Combine(store, "POS.ini")).Replace("Account=store@mainstreet.example", "Account="))
                               Receive(f, "ABCD9012", "Other", 0)
-                          End Sub, Customer("3"), Mailbox(1), Customer("3"), Mailbox(0), Customer("3"), Mailbox(0),
+                          End Sub, Customer("3"),
+                          Sub(d)
+                              Raise(Find(Of ListBox)(d, "lstBoxes"), "OnDoubleClick", EventArgs.Empty)
+                              Assert.Equal(DialogResult.None, d.DialogResult)
+                              Mailbox(1)(d)
+                          End Sub, Sub(d) Click(d, "OK"), Customer("3"), Mailbox(0), Customer("3"), Mailbox(0),
                           Sub(d)
                               Assert.Equal("Failed to send email notifying customer of package received" & vbCrLf & "SendMAPIMail Status =  not logged in to email provider.", Message(d))
                               Click(d, "OK")

@@ -1,13 +1,15 @@
 Imports System.Diagnostics
+Imports System.Globalization
 Imports System.IO
 Imports System.Reflection
+Imports System.Threading
 Imports System.Windows.Forms
 Imports ReSource.Common
 Imports Xunit
 
 ''' <summary>D9-D13, D15, D16: reports, DHL close-out without an RSA associate ID, FedEx export, manifest marking, carrier link, setup.</summary>
 Public Class JobsReports
-    ''' <summary>D9: each Report menu item asks the POS for DropOff.rpt over the shown days, for all carriers or the one named.</summary>
+    ''' <summary>D9: each Report menu item asks the POS for DropOff.rpt over the shown days (whole days, whatever time the start picker holds), for all carriers or the one named.</summary>
     <Fact>
     Public Sub D9_ReportMenuAsksThePOSForTheDropOffReport()
         NewDataFolder()
@@ -15,6 +17,7 @@ Public Class JobsReports
         Dialogs.Launch(0, Sub(f)
                               Dim report As ToolStripMenuItem = MenuItem(f, "ReportToolStripMenuItem")
                               items = report.DropDownItems.Cast(Of ToolStripItem).Select(Function(i) i.Text).ToArray
+                              Find(Of DateTimePicker)(f, "dtShowFrom").Value = Date.Today.AddHours(10)
                               report.DropDownItems(0).PerformClick()
                               report.DropDownItems.Cast(Of ToolStripItem).Single(Function(i) i.Text = "Drop Off - Puro lator").PerformClick()
                           End Sub)
@@ -79,10 +82,22 @@ Public Class JobsReports
 
     ''' <summary>
     ''' D12: opening the screen marks reported the drop-offs of AutoReport carriers dated up to the close of their
-    ''' latest manifest (highest man_end; FedEx's manifest is named FEDX); the grid shows them checked.
+    ''' latest manifest (highest man_end; FedEx's manifest is named FEDX); the grid shows them checked. In a
+    ''' day-first culture too: the screen's dates reach the database as Access reads them. A click on the Reported
+    ''' column's header changes no package.
     ''' </summary>
     <Fact>
     Public Sub D12_ManifestMarksDropOffsReported()
+        Dim culture As CultureInfo = Thread.CurrentThread.CurrentCulture
+        Thread.CurrentThread.CurrentCulture = New CultureInfo("de-DE")
+        Try
+            ManifestMarksDropOffsReported()
+        Finally
+            Thread.CurrentThread.CurrentCulture = culture
+        End Try
+    End Sub
+
+    Private Sub ManifestMarksDropOffsReported()
         Dim manifest As String = Path.Combine(NewDataFolder(), "Manifest.MDB")
         Dim today As Date = Date.Today
         Dim upsBefore As Integer = AddDropOff(1, 4, 0, "1Z999AA10123456784", today.AddHours(8))
@@ -91,15 +106,19 @@ Public Class JobsReports
         Dim ground As Integer = AddDropOff(3, 9, 0, "61299995669352455466", today.AddHours(9))
         Dim dhl As Integer = AddDropOff(4, 10, 0, "4811223344", today.AddHours(7))
         For Each row As String In {"#12:00#, 5, 'UPS'", "#23:00#, 4, 'UPS'", "#10:00#, 2, 'FEDX'", "#23:59#, 9, 'DHL'"}
-            Execute(manifest, "INSERT INTO ShipArc ([Date], [Time], man_end, carrier) VALUES (#" & today.ToString("MM/dd/yyyy") & "#, " & row & ")")
+            Execute(manifest, "INSERT INTO ShipArc ([Date], [Time], man_end, carrier) VALUES (#" & today.ToString("MM/dd/yyyy", CultureInfo.InvariantCulture) & "#, " & row & ")")
         Next
         Assert.Equal(today.AddHours(12), Global.DropOff.Manifest.GetLatestDate("UPS"))
 
         Dim shown As New Dictionary(Of String, Object)
         Dialogs.Launch(0, Sub(f)
-                              For Each r As DataGridViewRow In Find(Of DataGridView)(f, "DataGridView1").Rows
+                              Dim grid As DataGridView = Find(Of DataGridView)(f, "DataGridView1")
+                              For Each r As DataGridViewRow In grid.Rows
                                   shown(r.Cells("colTrackNo").Value) = r.Cells("colReportedToCarrier").Value
                               Next
+                              grid.CurrentCell = grid.Rows(0).Cells("colReportedToCarrier")
+                              ' A header click, as Windows reports it (Mono's grid reports none).
+                              GetType(FormDropOff).GetMethod("DataGridView1_CellClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, {grid, New DataGridViewCellEventArgs(grid.CurrentCell.ColumnIndex, -1)})
                           End Sub)
         Dim reported = Function(id As Integer)
                            Dim p As New DropOffPackage
@@ -163,10 +182,11 @@ Public Class JobsReports
         Assert.Equal({"0", "2.5", "2.5"}, {4, 8, 9}.Select(Function(id) CStr(Execute(ars, "SELECT Compensation FROM ServiceClassesTbl WHERE ID = " & id))))
     End Sub
 
-    ''' <summary>Setup: Cancel with unsaved edits puts the stored values back and keeps the form open; nothing is written.</summary>
+    ''' <summary>Setup, of a franchise without UPS: it loads the stored values; Cancel with unsaved edits puts them back and keeps the form open; nothing is written.</summary>
     <Fact>
     Public Sub SetupCancelRestoresTheStoredValues()
         Dim ars As String = Path.Combine(NewDataFolder(), "ARS.MDB")
+        Execute(ars, "DELETE FROM ARSCarriers WHERE [Name] = 'UPS'")
         Dim after As String = ""
         Dialogs.LaunchSetup(Sub(f)
                                 Find(Of TextBox)(f, "txtInventoryItem").Text = "OTHER"
