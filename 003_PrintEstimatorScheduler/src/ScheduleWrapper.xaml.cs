@@ -213,8 +213,8 @@ namespace PrintEstimatorScheduler
         protected IDatabase _ScheduleDB = null;
 
         /// <summary>
-        /// Same lookup as JobSetup, but only while still null; this may return null if the file is
-        /// missing.
+        /// Same lookup as JobSetup, but only while still null; throws if the file is missing, so the
+        /// launch reports which database it lacks.
         /// </summary>
         public IDatabase ScheduleDB
         {
@@ -228,6 +228,10 @@ namespace PrintEstimatorScheduler
                         _ScheduleDB = new AccessDB(string.Format("Provider=Microsoft.Jet.OLEDB.4.0; Data Source={0}Schedule.mdb", Input.DatabasePath));
                         DataServices.SetService("Schedule", _ScheduleDB);
                     }
+                }
+                if (_ScheduleDB == null)
+                {
+                    throw new FileNotFoundException("Schedule database not found", Input.DatabasePath + "Schedule.mdb");
                 }
                 return _ScheduleDB;
             }
@@ -361,7 +365,7 @@ namespace PrintEstimatorScheduler
                     {
                         BitmapImage logo = new BitmapImage();
                         logo.BeginInit();
-                        logo.UriSource = new Uri(backLogoFile, System.UriKind.Relative);
+                        logo.UriSource = new Uri(Path.GetFullPath(backLogoFile), System.UriKind.Absolute);
                         // OnLoad reads the whole file now, so the image file is not kept open.
                         logo.CacheOption = BitmapCacheOption.OnLoad;
                         logo.EndInit();
