@@ -197,7 +197,7 @@ namespace PrintEstimatorScheduler {
     private void LB_DragEnter( object sender, DragEventArgs e ) {
       // Refuses the drag when the data is not a Schedule or when it would land on the control it
       // came from.
-      if( !e.Data.GetDataPresent( "ScheduleFormat" ) || sender == e.Source ) {
+      if( !e.Data.GetDataPresent( "ScheduleFormat" ) || sender == _Source ) {
         e.Effects = DragDropEffects.None;
       }
     }
@@ -285,7 +285,7 @@ namespace PrintEstimatorScheduler {
     private void StatusList_MouseDoubleClick( object sender, MouseButtonEventArgs e ) {
       Schedule Item = null;
       if( e.Source.GetType() == typeof( ListBox ) ) {
-        Item = ( (ListBoxItem)( (ListBox)e.Source ).SelectedItem ).Content as Schedule;
+        Item = ( (ListBoxItem)( (ListBox)e.Source ).SelectedItem )?.Content as Schedule;
       } else if( e.Source.GetType() == typeof( ListBoxItem ) ) {
         Item = ( (ListBoxItem)e.Source ).Content as Schedule;
       }
@@ -404,8 +404,8 @@ namespace PrintEstimatorScheduler {
       for( int row = 0; row < WEEKS_IN_MONTH; row++ ) {
         for( int col = 0; col < DAYS_IN_A_WEEK; col++ ) {
           DayBox = ItemGrid();
-          // Assumes SelectedDate is set; the constructor assigns today before the page loads.
-          if( Start.Date == FocusDate.SelectedDate.Value ) {
+          // A cleared date picker marks no day.
+          if( Start.Date == FocusDate.SelectedDate ) {
             DayBox.Background = Brushes.Yellow;
           }
           DayLabel = new Label();
