@@ -214,9 +214,9 @@ namespace PrintEstimatorScheduler.Data
                     // instead of inserting again.
                     if (Id == 0 && FindId()) NewObject = false;
                 }
-                // Changed is cleared even when the save or delete failed, so a retry needs the
-                // flag set again.
-                Changed = false;
+                // Changed is cleared only once the save or delete succeeded, so a failed one is
+                // tried again.
+                if (WasSaved) Changed = false;
             }
 
             return WasSaved;

@@ -89,8 +89,8 @@ namespace PrintEstimatorScheduler.Data
                 // A newly inserted option gets its id by name lookup, so option names are expected
                 // to be unique.
                 if (ScheduleOptionId == 0 && this.FindId()) this.NewObject = false;
-                // Cleared whether or not the save succeeded.
-                this.Changed = false;
+                // Cleared only once the save succeeded, so a failed save is tried again.
+                if (WasSaved) this.Changed = false;
             }
 
             return WasSaved;
