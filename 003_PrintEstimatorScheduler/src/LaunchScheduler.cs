@@ -29,9 +29,13 @@ namespace PrintEstimatorScheduler {
       }
     }
 
+    protected static bool DynamicDLLLocationRegistered = false;
+
     protected void RegisterDynamicDLLLocation(string DynamicDLLFolder) {
-      // Each call adds another resolver handler; a handler returns null when no embedded resource
-      // matches, leaving the next resolver or the load failure in place.
+      // The resolver handler is added once per process, however often the host calls Launch; it
+      // returns null when no embedded resource matches, leaving the load failure in place.
+      if( DynamicDLLLocationRegistered ) { return; }
+      DynamicDLLLocationRegistered = true;
       AppDomain.CurrentDomain.AssemblyResolve += delegate( object sender, ResolveEventArgs args ) {
         // Resource names follow Namespace.Folder.AssemblyName.dll, so a request for "Foo,
         // Version=..." looks up "PrintEstimatorScheduler.EmbeddedDLLs.Foo.dll".
