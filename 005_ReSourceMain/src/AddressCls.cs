@@ -5,7 +5,7 @@ namespace ReSourceMain
     /// <summary>
     /// A description of the Addresses SQL table
     /// </summary>
-    public class AddressCls
+    public class AddressCls : INotifyPropertyChanged
     {
         #region Properties and Fields
         /// <summary>

@@ -8,7 +8,7 @@ namespace ReSourceMain
     /// sets IsDirty. A newly constructed instance therefore starts clean, with numbers at zero,
     /// strings null and the bool false.
     /// </summary>
-    public class FedExInfo
+    public class FedExInfo : INotifyPropertyChanged
     {
         /// <summary>
         /// The backing fields are written only by their property setters. Writing a field directly

@@ -7,7 +7,7 @@ namespace ReSourceMain
     /// compare-assign-notify pattern as the package record. No field has an initializer: numbers
     /// start at zero, and InvCode and InvDesc start as null.
     /// </summary>
-    public class PKGCustPackInvExt
+    public class PKGCustPackInvExt : INotifyPropertyChanged
     {
         #region PROPERTYCHANGE
 

@@ -8,7 +8,7 @@ namespace ReSourceMain
     /// raises PropertyChanged. All fields start at zero, so a freshly constructed instance is not
     /// dirty.
     /// </summary>
-    public class PkgCustPackBoxExt
+    public class PkgCustPackBoxExt : INotifyPropertyChanged
     {
         #region PROPERTYCHANGE
 

@@ -5,7 +5,7 @@ namespace ReSourceMain
     /// <summary>
     /// A description of the Pkg_CustPack_Ext SQL table
     /// </summary>
-    public class PkgCustPackExt
+    public class PkgCustPackExt : INotifyPropertyChanged
     {
         #region Properties and Fields
         /// <summary>

@@ -13,7 +13,7 @@ namespace ReSourceMain
     /// data straight to the database by package id and do not change these properties. The label
     /// writers read PackageIDNumber from this object.
     /// </summary>
-    public class PkgPackages
+    public class PkgPackages : INotifyPropertyChanged
     {
         #region DataProperties
         /// <summary>

@@ -7,7 +7,7 @@ namespace ReSourceMain
     /// compare, store and notify setters as FedExInfo. Two differences matter: IsDirty has a public
     /// setter here, and OnPropertyChanged is protected virtual.
     /// </summary>
-    public class SpecialsCls
+    public class SpecialsCls : INotifyPropertyChanged
     {
         /// <summary>
         /// A short holds -32768 to 32767. Taking FedExInfo.Archive, an int, into this property

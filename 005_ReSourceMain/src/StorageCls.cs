@@ -9,7 +9,7 @@ namespace ReSourceMain
     /// compare-then-set setter, so assigning the value already held raises no event and leaves
     /// IsDirty unchanged.
     /// </summary>
-    public class CommodityCls 
+    public class CommodityCls : INotifyPropertyChanged
     {               
         private int _archive;
 		private decimal _packageIDNumber;
@@ -371,7 +371,7 @@ namespace ReSourceMain
     /// compare-then-set and dirty-marking pattern as CommodityCls, and here every property takes
     /// part.
     /// </summary>
-    public class AirbornePkgInfo
+    public class AirbornePkgInfo : INotifyPropertyChanged
     {
 
         /// <summary>
