@@ -183,7 +183,7 @@ namespace ReSourceMain
                 if (_ServiceName != value)
                 {
                     _ServiceName = value;
-                    OnPropertyChanged("Name");
+                    OnPropertyChanged("ServiceName");
                 }
             }
         }
@@ -199,7 +199,7 @@ namespace ReSourceMain
                 if (_type != value)
                 {
                     _type = value;
-                    OnPropertyChanged("Type");
+                    OnPropertyChanged("TypeName");
                 }
             }
         }
@@ -215,7 +215,7 @@ namespace ReSourceMain
                 if (_id != value)
                 {
                     _id = value;
-                    OnPropertyChanged("Id");
+                    OnPropertyChanged("ServiceTrack");
                 }
             }
         }
