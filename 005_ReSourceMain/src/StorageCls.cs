@@ -5,9 +5,8 @@ using System.Data.Odbc;
 namespace ReSourceMain
 {
     /// <summary>
-    /// Commodity line of a shipment. Every property except Length, Width and Height goes through a
-    /// compare-then-set setter, so assigning the value already held raises no event and leaves
-    /// IsDirty unchanged.
+    /// Commodity line of a shipment. Every property goes through a compare-then-set setter, so
+    /// assigning the value already held raises no event and leaves IsDirty unchanged.
     /// </summary>
     public class CommodityCls : INotifyPropertyChanged
     {               
@@ -37,25 +36,41 @@ namespace ReSourceMain
 
         private string _DimUnits;
         private int _HazardousItem;
-        /// <summary>
-        /// Length, Width and Height are plain pass-through properties. Changing them raises no
-        /// PropertyChanged and does not set IsDirty, so a save that checks IsDirty will not see a
-        /// dimension-only edit.
-        /// </summary>
         public double Length
         {
             get { return _Length; }
-            set { _Length = value; }
+            set
+            {
+                if (_Length != value)
+                {
+                    _Length = value;
+                    OnPropertyChanged("Length");
+                }
+            }
         }
         public double Width
         {
             get { return _Width; }
-            set { _Width = value; }
+            set
+            {
+                if (_Width != value)
+                {
+                    _Width = value;
+                    OnPropertyChanged("Width");
+                }
+            }
         }
         public double Height
         {
             get { return _Height; }
-            set { _Height = value; }
+            set
+            {
+                if (_Height != value)
+                {
+                    _Height = value;
+                    OnPropertyChanged("Height");
+                }
+            }
         }
        
         /// <summary>
