@@ -1701,8 +1701,8 @@ namespace ReSourceMain
                     CarrierIndex = SafeInt(myrow["CarrierIndex"].ToString());
                     GroupIDNumber = SafeInt(myrow["GroupIDNumber"].ToString());
                     ManifestName = myrow["ManifestName"].ToString();
-                    DblProcessDate = SafeInt(myrow["DblProcessDate"].ToString());
-                    DblPickupDate = SafeInt(myrow["DblPickupDate"].ToString());
+                    DblProcessDate = SafeDouble(myrow["DblProcessDate"].ToString());
+                    DblPickupDate = SafeDouble(myrow["DblPickupDate"].ToString());
                     ServiceName = myrow["ServiceName"].ToString();
                     Packaging = myrow["Packaging"].ToString();
                     ClerkId = myrow["ClerkId"].ToString();
@@ -1728,9 +1728,9 @@ namespace ReSourceMain
                     RoutingCode = myrow["RoutingCode"].ToString();
                     DelvDate = Convert.ToDateTime(myrow["DelvDate"].ToString());
                     DelvTime = Convert.ToDateTime(myrow["DelvTime"].ToString());
-                    DblDelvDate = SafeInt(myrow["DblDelvDate"].ToString());
-                    RealDelvDate = Convert.ToDateTime(myrow["RealDelvDate"].ToString());
-                    RealDelvTime = Convert.ToDateTime(myrow["RealDelvTime"].ToString());
+                    DblDelvDate = SafeDouble(myrow["DblDelvDate"].ToString());
+                    RealDelvDate = myrow.IsNull("RealDelvDate") ? DateTime.MinValue : Convert.ToDateTime(myrow["RealDelvDate"].ToString());
+                    RealDelvTime = myrow.IsNull("RealDelvTime") ? DateTime.MinValue : Convert.ToDateTime(myrow["RealDelvTime"].ToString());
                     RealDblDelvDate = SafeDouble(myrow["RealDblDelvDate"].ToString());
                     OvrDim = myrow["OvrDim"].ToString();
                     DidLabel = myrow["DidLabel"].ToString();
