@@ -1,5 +1,6 @@
 using System;
 using System.Collections.Generic;
+using System.ComponentModel;
 using System.IO;
 using System.Xml;
 using ReSourceMain;
@@ -21,6 +22,22 @@ namespace ReSource.Tests
 			Package.ScaleWeight = 2.5;
 			Assert.Equal(new[] { "TrackNo", "ScaleWeight" }, Changed);
 			Assert.True(Package.IsDirty);
+
+			SpecialsCls Special = new SpecialsCls();
+			CommodityCls Commodity = new CommodityCls();
+			Assert.All(new object[] { Package, new AddressCls(), new FedExInfo(), new PKGCustPackInvExt(), new PkgCustPackBoxExt(),
+				new PkgCustPackExt(), Special, Commodity, new AirbornePkgInfo() }, Record => Assert.IsAssignableFrom<INotifyPropertyChanged>(Record));
+			Changed.Clear();
+			((INotifyPropertyChanged)Special).PropertyChanged += (s, e) => Changed.Add(e.PropertyName);
+			((INotifyPropertyChanged)Commodity).PropertyChanged += (s, e) => Changed.Add(e.PropertyName);
+			Special.ServiceName = "Saturday delivery";
+			Special.TypeName = "Delivery";
+			Special.ServiceTrack = "SAT";
+			Commodity.Length = 12;
+			Commodity.Width = 8;
+			Commodity.Height = 4;
+			Assert.Equal(new[] { "ServiceName", "TypeName", "ServiceTrack", "Length", "Width", "Height" }, Changed);
+			Assert.True(Commodity.IsDirty);
 		}
 
 		[Fact]
