@@ -328,8 +328,8 @@ Partial Public Class FormDropOff
             ' NumericUpDown.Value outside Minimum/Maximum throws ArgumentOutOfRangeException.
             If tempWeight < nudWeight.Minimum Then
                 tempWeight = nudWeight.Minimum
-                Me.nudPounds.Value = Decimal.Floor(Me.nudWeight.Value)
-                Me.nudOunces.Value = (Me.nudWeight.Value - Me.nudPounds.Value) * 16
+                Me.nudPounds.Value = Decimal.Floor(tempWeight)
+                Me.nudOunces.Value = (tempWeight - Me.nudPounds.Value) * 16
 
             End If
             Me.nudWeight.Value = tempWeight
@@ -488,6 +488,8 @@ Partial Public Class FormDropOff
                     Exit Function
                 End If
             Finally
+                ' restore the original cursor
+                Me.Cursor = saveCursor
             End Try
         End If
     End Function
