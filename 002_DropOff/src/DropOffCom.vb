@@ -42,6 +42,7 @@ Public Class DropOffCom
         Try
             Dim t As New FormDropoffSetup
             t.ShowDialog()
+            t.Dispose()
             Return 0
         Catch ex As Exception
             MsgBox(ex.Message)
@@ -74,13 +75,17 @@ Public Class DropOffCom
                     cmd.CommandText = "CREATE TABLE VerificationTbl (VerifiedDate DATETIME)"
                     cmd.ExecuteNonQuery()
                     cmd.Connection.Close()
-                    LastVerified = "11/19/1963"
+                    LastVerified = #11/19/1963#
                 Else
                     ReSource.Communication.ErrorHandler.ShowError(oedb, Reflection.MethodBase.GetCurrentMethod())
+                    cmd.Connection.Close()
+                    cmd.Dispose()
                     Return -2
                 End If
             Catch ex As Exception
                 ReSource.Communication.ErrorHandler.ShowError(ex, Reflection.MethodBase.GetCurrentMethod())
+                cmd.Connection.Close()
+                cmd.Dispose()
                 Return -3
             End Try
 

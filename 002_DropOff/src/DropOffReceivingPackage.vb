@@ -260,8 +260,8 @@ Public MustInherit Class DropOffReceivingPackage
     Public Overridable Function Add(ByRef newID As Integer) As String
 
         Add = ""
-        Dim myOdbccommand As OdbcCommand
-        Dim myOdbcReader As OdbcDataReader
+        Dim myOdbccommand As OdbcCommand = Nothing
+        Dim myOdbcReader As OdbcDataReader = Nothing
         Dim sql As String = "SELECT * FROM " & TableName & " WHERE TrackNo = ?;"
 
         Try
@@ -290,6 +290,10 @@ Public MustInherit Class DropOffReceivingPackage
 
         Catch ex As Exception
             ErrorHandler.ShowError(ex, MethodBase.GetCurrentMethod)
+        Finally
+            Adapter.InsertCommand.Connection.Close()
+            If Not myOdbcReader Is Nothing Then myOdbcReader.Dispose()
+            If Not myOdbccommand Is Nothing Then myOdbccommand.Dispose()
         End Try
     End Function
 

@@ -204,6 +204,7 @@ Public Class DropOffReceivingSetup
                 ErrorHandler.ShowError(ex, (MethodInfo.GetCurrentMethod), str)
             Finally
                 If Not dbr Is Nothing Then dbr.Dispose()
+                Adapter.SelectCommand.Connection.Close()
             End Try
 
         Catch ex As Exception

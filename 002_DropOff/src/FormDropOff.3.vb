@@ -183,6 +183,7 @@ Partial Public Class FormDropOff
             If Not dr Is Nothing Then
                 dr.Dispose()
             End If
+            If Not cmd Is Nothing Then cmd.Dispose()
 
         End Try
         Return ret

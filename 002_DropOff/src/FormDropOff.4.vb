@@ -284,6 +284,8 @@ Partial Public Class FormDropOff
             cmd.Dispose()
         Catch ex As Exception
             Call ErrorHandler.ShowError(ex, System.Reflection.MethodBase.GetCurrentMethod())
+        Finally
+            If Not cmd Is Nothing Then cmd.Dispose()
         End Try
         Return retval
     End Function

@@ -154,7 +154,7 @@ Public Class Manifest
     ''' </summary>
     Public Shared Function GetLatestDate(ByVal carrierName As String) As Date
         Dim man As New Manifest
-        Dim cmd As OdbcCommand
+        Dim cmd As OdbcCommand = Nothing
         Dim dr As ReSource.Common.SafeDataReader = Nothing
         Dim commandText As String = ""
 
@@ -185,6 +185,9 @@ Public Class Manifest
                 conn.Dispose()
             Catch ex As Exception
                 ErrorHandler.ShowError(ex, MethodBase.GetCurrentMethod, commandText)
+                If Not dr Is Nothing Then dr.Dispose()
+                If Not cmd Is Nothing Then cmd.Dispose()
+                man.Adapter.SelectCommand.Connection.Dispose()
                 Return #12:00:00 AM#
             End Try
         Catch ex As Exception
