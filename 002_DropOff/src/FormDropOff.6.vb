@@ -231,7 +231,7 @@ Partial Public Class FormDropOff
                     End If
 
                 Else
-                    POSMessageBox(errMsg, "Error saving package", MessageBoxButtons.OK, MessageBoxIcon.None, MessageBoxDefaultButton.Button1)
+                    POSMessageBox("The package was not saved.", "Error saving package", MessageBoxButtons.OK, MessageBoxIcon.None, MessageBoxDefaultButton.Button1)
                 End If
             Else
                 POSMessageBox(errMsg, "Error saving package", MessageBoxButtons.OK, MessageBoxIcon.None, MessageBoxDefaultButton.Button1)
@@ -383,6 +383,8 @@ Partial Public Class FormDropOff
             customer.Load(custID, 1)
 
             message = BuildMessage(package, Me.customer)
+            ' BuildMessage has shown its error; an empty body is not mailed.
+            If message = "" Then Exit Sub
             carrierName = Carrier.GetByID(_carrierServices, package.Carrier).Name
 
             'Build the subject line

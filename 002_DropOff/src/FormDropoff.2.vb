@@ -610,6 +610,9 @@ Partial Public Class FormDropOff
         Try
             Me.SuspendLayout()
             Me.gbService.Visible = False
+            For oldIndex As Integer = Me.gbService.Controls.Count - 1 To 0 Step -1
+                Me.gbService.Controls(oldIndex).Dispose()
+            Next
             Me.gbService.Controls.Clear()
             Dim vertical As Short = 12
             Dim horizontal As Short = 21

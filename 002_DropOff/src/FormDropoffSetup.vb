@@ -116,6 +116,8 @@ Public Class FormDropoffSetup : Inherits BaseForms.BaseSaveCancel
             For Each dr As DataRow In dtMaster.Rows
                 boxString.Append(dr.Item("ID").ToString & ",")
             Next
+            ' With no carrier rows the list is just NULL, which matches no service.
+            If boxString.Length = 0 Then boxString.Append("NULL,")
             boxString.Remove(boxString.Length - 1, 1)
             cmdText = "SELECT ID, CarrierID, ServiceClassName, Overweight,  Compensation, OverweightCompensation FROM " & serviceInfo.TableName & " WHERE CarrierID IN (" & boxString.ToString & ")"
             detailDataAdapter = New Odbc.OdbcDataAdapter(cmdText, cn)

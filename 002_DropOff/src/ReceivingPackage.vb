@@ -165,9 +165,9 @@ Public Class ReceivingPackage
 
         Try
 
-            ' Adds the receiving columns after CustomerID. whereCondition and the date range go to
-            ' the base unchanged.
-            dr = MyBase.GetFromDb(conn, ", MailBox, DatePickedUp, PickedUpBy, ReceivedPackageType, CODAmount ", whereCondition, minDate, maxDate)
+            ' Adds the receiving columns, then the caller's additionalSelect, after CustomerID.
+            ' whereCondition and the date range go to the base unchanged.
+            dr = MyBase.GetFromDb(conn, ", MailBox, DatePickedUp, PickedUpBy, ReceivedPackageType, CODAmount " & additionalSelect, whereCondition, minDate, maxDate)
         Catch ex As Exception
             ErrorHandler.ShowError(ex, MethodInfo.GetCurrentMethod)
         End Try
