@@ -527,6 +527,8 @@ Partial Public Class FormDropOff
                     End If
                     DHLDeleteDropOff = 1
                 Finally
+                    ' restore the original cursor
+                    Me.Cursor = saveCursor
                 End Try
             End If
         Catch ex As Exception

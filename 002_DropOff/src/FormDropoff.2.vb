@@ -230,6 +230,7 @@ Partial Public Class FormDropOff
     Private Sub SetupToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SetupToolStripMenuItem.Click
         Dim c As New FormDropoffSetup
         c.ShowDialog()
+        c.Dispose()
         ' The setup is reread after the dialog closes, so changes made there take effect without
         ' reopening the form.
         setup.Fill()
