@@ -117,8 +117,9 @@ Public Class DropOffPackage
 
         Try
 
-            ' The extra columns follow CustomerID, hence the leading comma.
-            dr = MyBase.GetFromDb(conn, ", ReportedToCarrier, Weight, NumberofPackages, DateReported", whereCondition, minDate, maxDate)
+            ' The drop-off columns, then the caller's additionalSelect, follow CustomerID, hence the
+            ' leading comma.
+            dr = MyBase.GetFromDb(conn, ", ReportedToCarrier, Weight, NumberofPackages, DateReported" & additionalSelect, whereCondition, minDate, maxDate)
         Catch ex As Exception
             ErrorHandler.ShowError(ex, MethodBase.GetCurrentMethod)
         End Try
