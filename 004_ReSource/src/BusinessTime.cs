@@ -10,14 +10,14 @@ namespace ReSource
 			if (DT2 > DT1)
 			{
 				int StartDayHour = StartHour(DT1.DayOfWeek);
-				int EdDayHour = EndHour(DT1.DayOfWeek);
-				for (; DT1.Hour < StartDayHour || DT1.Hour >= EdDayHour || StartDayHour == -1; 
-					StartDayHour = StartHour(DT1.DayOfWeek), EdDayHour = EndHour(DT1.DayOfWeek))
+				int EndDayHour = EndHour(DT1.DayOfWeek);
+				for (; DT1.Hour < StartDayHour || DT1.Hour >= EndDayHour || StartDayHour == -1; 
+					StartDayHour = StartHour(DT1.DayOfWeek), EndDayHour = EndHour(DT1.DayOfWeek))
 					DT1 = new DateTime(DT1.Year, DT1.Month, DT1.Day, DT1.Hour, 0, 0).AddHours(1);
 				StartDayHour = StartHour(DT2.DayOfWeek);
-				EdDayHour = EndHour(DT2.DayOfWeek);
-				for (; DT2.Hour < StartDayHour || DT2 > DT2.Date.AddHours(EdDayHour) || StartDayHour == -1;
-					StartDayHour = StartHour(DT2.DayOfWeek), EdDayHour = EndHour(DT2.DayOfWeek))
+				EndDayHour = EndHour(DT2.DayOfWeek);
+				for (; DT2.Hour < StartDayHour || DT2 > DT2.Date.AddHours(EndDayHour) || StartDayHour == -1;
+					StartDayHour = StartHour(DT2.DayOfWeek), EndDayHour = EndHour(DT2.DayOfWeek))
 					DT2 = new DateTime(DT2.AddTicks(-1).Ticks / TimeSpan.TicksPerHour * TimeSpan.TicksPerHour);
 				if (DT2 > DT1)
 				{

@@ -62,9 +62,9 @@ namespace ReSource
 
 		public override string ToString()
 		{
-			XmlSerializer ResponseXML = new XmlSerializer(GetType());
+			XmlSerializer XS = new XmlSerializer(GetType());
 			StringWriter S = new StringWriter();
-			ResponseXML.Serialize(S, this);
+			XS.Serialize(S, this);
 			return S.ToString();
 		}
 	}
