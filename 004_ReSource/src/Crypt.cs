@@ -207,7 +207,7 @@ namespace ReSource
 			byte[] Ret = new byte[Len];
 			for (int I = 0; I < Len; I++)
 			{
-				Ret[I] = System.Convert.ToByte((int)AsChar[I]);
+				Ret[I] = System.Convert.ToByte(AsChar[I]);
 			}
 			return Ret;
 		}
@@ -218,7 +218,7 @@ namespace ReSource
 			string NewHex = "";
 			foreach (byte Num in Bytes)
 			{
-				NewHex = System.Convert.ToString((int)Num, 16);
+				NewHex = System.Convert.ToString(Num, 16);
 				if (NewHex.Length == 1)
 					NewHex = "0" + NewHex;
 				Ret += NewHex;
