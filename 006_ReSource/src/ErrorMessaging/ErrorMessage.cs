@@ -13,7 +13,7 @@ namespace ReSource.ErrorMessaging
 		{		
 			// Shows the exception message and the method name in a modal box; nothing is logged or
 			// rethrown, so callers carry on after the user dismisses it.
-			MessageBox.Show($"{ex.Message.ToString()}{"\r\nProcedure: "}{mthd}", "ReSource Error Handler");
+			MessageBox.Show($"{ex.Message}\r\nProcedure: {mthd}", "ReSource Error Handler");
 		}
 	
 	}

@@ -278,8 +278,8 @@ namespace ReSource.SelectCustomer
 			{
 				// Adds an XmlDeclaration node ahead of the root element, so it must be appended
 				// before the root.
-				var RootNode = XmlDoc.CreateNode(XmlNodeType.XmlDeclaration, "", "");
-				XmlDoc.AppendChild(RootNode);
+				var Declaration = XmlDoc.CreateNode(XmlNodeType.XmlDeclaration, "", "");
+				XmlDoc.AppendChild(Declaration);
 
 				var RootElement = XmlDoc.CreateElement("", RootName, "");
 				XmlText RootTextNode = XmlDoc.CreateTextNode(RootText);
