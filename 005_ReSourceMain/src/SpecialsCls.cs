@@ -21,8 +21,8 @@ namespace ReSourceMain
         private int _idx;
         private int _spclType;
         private string _selected;
-        private string _type;
-        private string _id;
+        private string _typeName;
+        private string _serviceTrack;
         private decimal _value1;
         private double _dblValue1;
         private decimal _value2;
@@ -193,12 +193,12 @@ namespace ReSourceMain
         /// </summary>
         public string TypeName
         {
-            get { return _type; }
+            get { return _typeName; }
             set
             {
-                if (_type != value)
+                if (_typeName != value)
                 {
-                    _type = value;
+                    _typeName = value;
                     OnPropertyChanged("TypeName");
                 }
             }
@@ -209,12 +209,12 @@ namespace ReSourceMain
         /// </summary>
         public string ServiceTrack
         {
-            get { return _id; }
+            get { return _serviceTrack; }
             set
             {
-                if (_id != value)
+                if (_serviceTrack != value)
                 {
-                    _id = value;
+                    _serviceTrack = value;
                     OnPropertyChanged("ServiceTrack");
                 }
             }
