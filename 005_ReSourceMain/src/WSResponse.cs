@@ -95,7 +95,7 @@ namespace ReSourceMain
             xdoc.Save(Filename);
             // Returns the process working directory, not the folder Filename was saved to, so a
             // relative Filename lands under this path and an absolute one may not.
-            return Directory.GetCurrentDirectory().ToString();
+            return Directory.GetCurrentDirectory();
         }
     }
 
