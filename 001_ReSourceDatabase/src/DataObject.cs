@@ -151,7 +151,7 @@ namespace ReSource.Database
         /// <returns>Returns true on success or false on failure to load values.</returns>
         public virtual bool LoadObject(SerializableDictionary<string, object> Values)
         {
-            bool successfull = true;
+            bool successful = true;
 
             PropertyInfo[] PIArray = this.GetType().GetProperties(BindingFlags.Instance | BindingFlags.Public);
             object[] Atts = null;
@@ -174,11 +174,11 @@ namespace ReSource.Database
                 {
                     // The value could not be written to the property (e.g. a type that does not fit), keep loading
                     // the others but report the failure
-                    successfull = false;
+                    successful = false;
                 }
             }
 
-            return successfull;
+            return successful;
         }
         /// <summary>
         /// Using the public values or readable values set for this object (by default unless excluded),
