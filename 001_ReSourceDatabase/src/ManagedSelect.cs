@@ -172,14 +172,14 @@ namespace ReSource.Database
             // Attach any parameters needed...
             if (this._Parameters.Count > 0)
             {
-                foreach (KeyValuePair<string, object> TempDict in this._Parameters)
+                foreach (KeyValuePair<string, object> TempKeyValue in this._Parameters)
                 {
                     // Not all database connections support key string parameters
                     // if not, we need to reference ParameterCharacter instead
                     if (Source.UseParameterKeyString)
-                        toReturn.Parameters.Add(Source.GetParameter(TempDict.Key, TempDict.Value));
+                        toReturn.Parameters.Add(Source.GetParameter(TempKeyValue.Key, TempKeyValue.Value));
                     else
-                        toReturn.Parameters.Add(Source.GetParameter(Source.ParameterCharacter, TempDict.Value));
+                        toReturn.Parameters.Add(Source.GetParameter(Source.ParameterCharacter, TempKeyValue.Value));
                 }
             }
 
