@@ -23,9 +23,9 @@ namespace ReSource.Database
             {
                 Result += "COLUMNS:\r\n";
 
-                foreach (KeyValuePair<string, object> columns in this.Columns)
+                foreach (KeyValuePair<string, object> column in this.Columns)
                 {
-                    Result += columns.Value.ToString() + "\r\n";
+                    Result += column.Value.ToString() + "\r\n";
                 }
             }
 
