@@ -1,7 +1,7 @@
 ' Stand-in for Windows Notepad, which DropOff's notes button starts with Shell("notepad <file>")
-' (FormDropOff.3.vb): a plain editor for one text file. "notepad <file>" opens the file, or an empty
-' page when it does not exist yet; File > Save (Ctrl+S) writes it, and closing with unsaved changes
-' asks whether to save them.
+' (FormDropOff.Packages.vb): a plain editor for one text file. "notepad <file>" opens the file, or
+' an empty page when it does not exist yet; File > Save (Ctrl+S) writes it, and closing with unsaved
+' changes asks whether to save them.
 Imports System.Drawing
 Imports System.IO
 Imports System.Windows.Forms
