@@ -1,5 +1,6 @@
-' The data, header, delegate and event-args types that WebReference1/Reference.vb and Reference.2.vb
-' name and Reference.2.vb does not hold: the rest of the generated proxy.
+' The data, header, delegate and event-args types that WebReference1/Reference.vb and
+' Reference.EventArgs.vb name and Reference.EventArgs.vb does not hold: the rest of the generated
+' proxy.
 Imports System.CodeDom.Compiler
 Imports System.ComponentModel
 Imports System.Diagnostics
