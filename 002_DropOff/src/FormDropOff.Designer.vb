@@ -242,7 +242,7 @@ Partial Class FormDropOff
         Me.lblDate.Location = New System.Drawing.Point(288, 43)
         Me.lblDate.Margin = New System.Windows.Forms.Padding(4, 0, 4, 0)
         Me.lblDate.Name = "lblDate"
-        Me.lblDate.Size = New System.Drawing.Size(94, TRACKSIZE)
+        Me.lblDate.Size = New System.Drawing.Size(94, 16)
         Me.lblDate.TabIndex = 2
         Me.lblDate.Text = "Dropoff date"
         '
@@ -255,7 +255,7 @@ Partial Class FormDropOff
         Me.txtTrackingNum.MaxLength = 50
         Me.txtTrackingNum.Name = "txtTrackingNum"
         Me.txtTrackingNum.Size = New System.Drawing.Size(284, 22)
-        Me.txtTrackingNum.TabIndex = SHIPNOSIZE
+        Me.txtTrackingNum.TabIndex = 10
         '
         'txtShipperNum
         '
@@ -275,7 +275,7 @@ Partial Class FormDropOff
         Me.lblTrackNum.Location = New System.Drawing.Point(6, 110)
         Me.lblTrackNum.Margin = New System.Windows.Forms.Padding(4, 0, 4, 0)
         Me.lblTrackNum.Name = "lblTrackNum"
-        Me.lblTrackNum.Size = New System.Drawing.Size(109, TRACKSIZE)
+        Me.lblTrackNum.Size = New System.Drawing.Size(109, 16)
         Me.lblTrackNum.TabIndex = 8
         Me.lblTrackNum.Text = "Tracking number"
         '
@@ -298,8 +298,8 @@ Partial Class FormDropOff
         Me.lblShipNum.Location = New System.Drawing.Point(6, 139)
         Me.lblShipNum.Margin = New System.Windows.Forms.Padding(4, 0, 4, 0)
         Me.lblShipNum.Name = "lblShipNum"
-        Me.lblShipNum.Size = New System.Drawing.Size(103, TRACKSIZE)
-        Me.lblShipNum.TabIndex = SHIPNOSIZE
+        Me.lblShipNum.Size = New System.Drawing.Size(103, 16)
+        Me.lblShipNum.TabIndex = 10
         Me.lblShipNum.Text = "Shipper number"
         '
         'lblPackageType
@@ -307,7 +307,7 @@ Partial Class FormDropOff
         Me.lblPackageType.AutoSize = True
         Me.lblPackageType.BackColor = System.Drawing.Color.Transparent
         Me.lblPackageType.Font = New System.Drawing.Font("Microsoft Sans Serif", 10.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.lblPackageType.Location = New System.Drawing.Point(TRACKSIZE, 212)
+        Me.lblPackageType.Location = New System.Drawing.Point(16, 212)
         Me.lblPackageType.Margin = New System.Windows.Forms.Padding(4, 0, 4, 0)
         Me.lblPackageType.Name = "lblPackageType"
         Me.lblPackageType.Size = New System.Drawing.Size(145, 17)
@@ -481,7 +481,7 @@ Partial Class FormDropOff
         DataGridViewCellStyle1.NullValue = Nothing
         Me.colDateEntered.DefaultCellStyle = DataGridViewCellStyle1
         Me.colDateEntered.HeaderText = "Entered"
-        Me.colDateEntered.MaxInputLength = SHIPNOSIZE
+        Me.colDateEntered.MaxInputLength = 10
         Me.colDateEntered.Name = "colDateEntered"
         Me.colDateEntered.ReadOnly = True
         Me.colDateEntered.Width = 75
@@ -608,7 +608,7 @@ Partial Class FormDropOff
         DataGridViewCellStyle5.NullValue = Nothing
         Me.colDateReported.DefaultCellStyle = DataGridViewCellStyle5
         Me.colDateReported.HeaderText = "Reported"
-        Me.colDateReported.MaxInputLength = SHIPNOSIZE
+        Me.colDateReported.MaxInputLength = 10
         Me.colDateReported.Name = "colDateReported"
         Me.colDateReported.ReadOnly = True
         Me.colDateReported.Width = 75
@@ -622,7 +622,7 @@ Partial Class FormDropOff
         Me.txtCustName.Margin = New System.Windows.Forms.Padding(4)
         Me.txtCustName.Name = "txtCustName"
         Me.txtCustName.ReadOnly = True
-        Me.txtCustName.Size = New System.Drawing.Size(177, TRACKSIZE)
+        Me.txtCustName.Size = New System.Drawing.Size(177, 16)
         Me.txtCustName.TabIndex = 34
         '
         'txtCustPhone
@@ -634,7 +634,7 @@ Partial Class FormDropOff
         Me.txtCustPhone.Margin = New System.Windows.Forms.Padding(4)
         Me.txtCustPhone.Name = "txtCustPhone"
         Me.txtCustPhone.ReadOnly = True
-        Me.txtCustPhone.Size = New System.Drawing.Size(177, TRACKSIZE)
+        Me.txtCustPhone.Size = New System.Drawing.Size(177, 16)
         Me.txtCustPhone.TabIndex = 35
         '
         'btnPickup
@@ -701,7 +701,7 @@ Partial Class FormDropOff
         Me.Label1.Location = New System.Drawing.Point(12, 24)
         Me.Label1.Margin = New System.Windows.Forms.Padding(4, 0, 4, 0)
         Me.Label1.Name = "Label1"
-        Me.Label1.Size = New System.Drawing.Size(39, TRACKSIZE)
+        Me.Label1.Size = New System.Drawing.Size(39, 16)
         Me.Label1.TabIndex = 41
         Me.Label1.Text = "From"
         '
@@ -712,7 +712,7 @@ Partial Class FormDropOff
         Me.Label4.Location = New System.Drawing.Point(24, 57)
         Me.Label4.Margin = New System.Windows.Forms.Padding(4, 0, 4, 0)
         Me.Label4.Name = "Label4"
-        Me.Label4.Size = New System.Drawing.Size(25, TRACKSIZE)
+        Me.Label4.Size = New System.Drawing.Size(25, 16)
         Me.Label4.TabIndex = 42
         Me.Label4.Text = "To"
         '
@@ -723,7 +723,7 @@ Partial Class FormDropOff
         Me.lblPackageWeight.Location = New System.Drawing.Point(6, 169)
         Me.lblPackageWeight.Margin = New System.Windows.Forms.Padding(4, 0, 4, 0)
         Me.lblPackageWeight.Name = "lblPackageWeight"
-        Me.lblPackageWeight.Size = New System.Drawing.Size(108, TRACKSIZE)
+        Me.lblPackageWeight.Size = New System.Drawing.Size(108, 16)
         Me.lblPackageWeight.TabIndex = 44
         Me.lblPackageWeight.Text = "Package Weight"
         Me.lblPackageWeight.Visible = False
@@ -747,7 +747,7 @@ Partial Class FormDropOff
         Me.lblReceivedPackageType.Location = New System.Drawing.Point(7, 169)
         Me.lblReceivedPackageType.Margin = New System.Windows.Forms.Padding(4, 0, 4, 0)
         Me.lblReceivedPackageType.Name = "lblReceivedPackageType"
-        Me.lblReceivedPackageType.Size = New System.Drawing.Size(98, TRACKSIZE)
+        Me.lblReceivedPackageType.Size = New System.Drawing.Size(98, 16)
         Me.lblReceivedPackageType.TabIndex = 46
         Me.lblReceivedPackageType.Text = "Package Type"
         '
@@ -823,7 +823,7 @@ Partial Class FormDropOff
         Me.lblWeight.AutoSize = True
         Me.lblWeight.Location = New System.Drawing.Point(6, 169)
         Me.lblWeight.Name = "lblWeight"
-        Me.lblWeight.Size = New System.Drawing.Size(50, TRACKSIZE)
+        Me.lblWeight.Size = New System.Drawing.Size(50, 16)
         Me.lblWeight.TabIndex = 62
         Me.lblWeight.Text = "Weight"
         '
@@ -843,7 +843,7 @@ Partial Class FormDropOff
         Me.lblPounds.AutoSize = True
         Me.lblPounds.Location = New System.Drawing.Point(134, 169)
         Me.lblPounds.Name = "lblPounds"
-        Me.lblPounds.Size = New System.Drawing.Size(33, TRACKSIZE)
+        Me.lblPounds.Size = New System.Drawing.Size(33, 16)
         Me.lblPounds.TabIndex = 64
         Me.lblPounds.Text = "Lbs."
         '
@@ -861,7 +861,7 @@ Partial Class FormDropOff
         Me.lblOunces.AutoSize = True
         Me.lblOunces.Location = New System.Drawing.Point(233, 169)
         Me.lblOunces.Name = "lblOunces"
-        Me.lblOunces.Size = New System.Drawing.Size(27, TRACKSIZE)
+        Me.lblOunces.Size = New System.Drawing.Size(27, 16)
         Me.lblOunces.TabIndex = 66
         Me.lblOunces.Text = "Oz."
         '
@@ -879,7 +879,7 @@ Partial Class FormDropOff
         Me.NumPackages.AutoSize = True
         Me.NumPackages.Location = New System.Drawing.Point(7, 194)
         Me.NumPackages.Name = "NumPackages"
-        Me.NumPackages.Size = New System.Drawing.Size(135, TRACKSIZE)
+        Me.NumPackages.Size = New System.Drawing.Size(135, 16)
         Me.NumPackages.TabIndex = 67
         Me.NumPackages.Text = "Number of Packages"
         '

@@ -254,16 +254,16 @@ Partial Public Class FormDropOff
             ' control for the carrier and service radio buttons
             If show Then
                 ' show the buttons
-                RecursivelyProcessControls(Me.gbCarrier, CType(TRACKSIZE, Base_Form.ControlSetupActions))
+                RecursivelyProcessControls(Me.gbCarrier, Base_Form.ControlSetupActions.ctlShow)
 
                 ' resize the datagridview
                 Me.DataGridView1.Width = Me.gbCarrier.Location.X - 35
 
             Else
                 ' hide the buttons
-                RecursivelyProcessControls(Me.gbCarrier, CType(32, Base_Form.ControlSetupActions))
+                RecursivelyProcessControls(Me.gbCarrier, Base_Form.ControlSetupActions.ctlHide)
                 ' Hiding processes both group boxes; showing processes only gbCarrier.
-                RecursivelyProcessControls(Me.gbService, CType(32, Base_Form.ControlSetupActions))
+                RecursivelyProcessControls(Me.gbService, Base_Form.ControlSetupActions.ctlHide)
 
                 ' resize the datagridview
                 Me.DataGridView1.Width = Me.Width - 35
