@@ -306,8 +306,8 @@ Partial Public Class FormDropOff
             If txtTrackingNum.Text.Length < 5 Then
                 validationIssues.Add(New ReSource.Common.ValidationIssue("Tracking number not entered or too short"))
             End If
-            If txtTrackingNum.Text.Length > 50 Then
-                validationIssues.Add(New ReSource.Common.ValidationIssue("Tracking number too long - maximum length = " & (50).ToString))
+            If txtTrackingNum.Text.Length > DropOffReceivingPackage.TRACKNUMSIZE Then
+                validationIssues.Add(New ReSource.Common.ValidationIssue("Tracking number too long - maximum length = " & DropOffReceivingPackage.TRACKNUMSIZE.ToString))
             End If
             If GetSelectedRadioButton(gbCarrier).Length = 0 Then
                 validationIssues.Add(New ReSource.Common.ValidationIssue("Carrier not selected"))
