@@ -123,9 +123,9 @@ Partial Public Class FormDropOff
                 ' the grid's column order. A name that is missing gives -1, and that cell
                 ' assignment throws.
                 dgrFilling.Cells(colTitles.IndexOf("colPackageID")).Value = rdr.GetInt32("ID").ToString.Trim
-                dgrFilling.Cells(colTitles.IndexOf("colCarrier")).Value = rdr.GetString("CarrierName").ToString.Trim
-                dgrFilling.Cells(colTitles.IndexOf("colService")).Value = rdr.GetString("ServiceClassName").ToString.Trim
-                dgrFilling.Cells(colTitles.IndexOf("colTrackNo")).Value = rdr.GetString("TrackNo").ToString.Trim
+                dgrFilling.Cells(colTitles.IndexOf("colCarrier")).Value = rdr.GetString("CarrierName").Trim
+                dgrFilling.Cells(colTitles.IndexOf("colService")).Value = rdr.GetString("ServiceClassName").Trim
+                dgrFilling.Cells(colTitles.IndexOf("colTrackNo")).Value = rdr.GetString("TrackNo").Trim
                 custID = rdr.GetInt32("CustomerID")
                 If custID > 0 Then
                     ' One shared customer object is reloaded for every row. A customer ID of 0 or

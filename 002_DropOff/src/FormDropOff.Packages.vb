@@ -202,7 +202,7 @@ Partial Public Class FormDropOff
             Dim Result As String = Regex.Replace(Input, Pattern, ReplacementString)
             For Each c As RadioButton In gBox.Controls
                 If TypeOf c Is RadioButton Then
-                    btn = CType(c, RadioButton)
+                    btn = c
                     Input = btn.Text.ToLower()
                     Result = Regex.Replace(Input, Pattern, ReplacementString)
                     If Result = caption.ToLower Then
@@ -227,7 +227,7 @@ Partial Public Class FormDropOff
             Dim Result As String = Regex.Replace(Input, Pattern, ReplacementString)
             For Each c As RadioButton In gBox.Controls
                 If TypeOf c Is RadioButton Then
-                    btn = CType(c, RadioButton)
+                    btn = c
                     Input = btn.Text.ToLower()
                     Result = Regex.Replace(Input, Pattern, ReplacementString)
                     If Result = caption.ToLower Then
@@ -251,7 +251,7 @@ Partial Public Class FormDropOff
             Dim btn As RadioButton
             For Each c As RadioButton In gb.Controls
                 If TypeOf c Is RadioButton Then
-                    btn = CType(c, RadioButton)
+                    btn = c
                     If btn.Checked Then
                         ' Returns "" when no button in the group is checked.
                         ret = btn.Text

@@ -42,7 +42,7 @@ Partial Public Class FormDropOff
                         Try
                             ' Sends the summed piece count shown to the clerk, so the close-out
                             ' covers the same number the clerk agreed to.
-                            Dim ShipStatus As DhlReporting.StatusMessage = dhlrpt.RsaDropOffCloseOut(ShipSetup.RSAAssociateID, ShipSetup.DHLAccountNo, Convert.ToInt32(pickupcount))
+                            Dim ShipStatus As DhlReporting.StatusMessage = dhlrpt.RsaDropOffCloseOut(ShipSetup.RSAAssociateID, ShipSetup.DHLAccountNo, pickupcount)
                             txtDHLStatus.Text = ShipStatus.StatusMessage1
                             ' A single timestamp is used for every package marked below and for
                             ' both ends of the printed report's date range.
@@ -118,7 +118,7 @@ Partial Public Class FormDropOff
             ' Moves the end date to the last second of the chosen day, so packages from that whole
             ' day are included. For example, 5 March 14:30 becomes 5 March 23:59:59.
             date2 = date2.AddDays(1).AddSeconds(-1)
-            Dim ReportName As String = CStr(sender.ToString)
+            Dim ReportName As String = sender.ToString
             ' The menu item's text is used as the report name after the "Drop Off - " prefix is
             ' removed. For example, "Drop Off - All" becomes "ALL".
             ReportName = ReportName.Replace(DropOffReportText, "")
