@@ -197,8 +197,7 @@ Public MustInherit Class DropOffReceivingPackage
         Dim key As Integer
         Try
 
-            Dim rTable As String = TableName
-            Dim commandText As String = "SELECT [ID] FROM " & rTable & " WHERE TrackNo = ?"
+            Dim commandText As String = "SELECT [ID] FROM " & TableName & " WHERE TrackNo = ?"
             cmd = New OdbcCommand(commandText, Adapter.SelectCommand.Connection)
             cmd.Parameters.AddWithValue("@TrackNo", If(trackingNumber, ""))
             If cmd.Connection.State <> ConnectionState.Open Then cmd.Connection.Open()

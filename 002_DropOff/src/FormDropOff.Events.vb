@@ -31,9 +31,7 @@ Partial Public Class FormDropOff
         Try
             ' The UPS entry in _carrierServices supplies the link, which opens in the default
             ' handler for that address.
-            Dim lnk As String = Carrier.GetByName(_carrierServices, "UPS").LinkToReportDropoff
-
-            System.Diagnostics.Process.Start(lnk)
+            System.Diagnostics.Process.Start(Carrier.GetByName(_carrierServices, "UPS").LinkToReportDropoff)
         Catch ex As Exception
             Call ErrorHandler.ShowError(ex, System.Reflection.MethodBase.GetCurrentMethod())
         End Try

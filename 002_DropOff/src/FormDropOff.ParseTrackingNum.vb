@@ -60,8 +60,7 @@ Partial Public Class FormDropOff
                     txtShipperNum.Text = trackNum.Substring(2, 6)
                     CheckRadioButton(gbCarrier, "UPS")
 
-                    Dim temp As String = trackNum.Substring(8, 2)
-                    Select Case temp
+                    Select Case trackNum.Substring(8, 2)
                         Case "27", "84"
                             CheckRadioButton(gbService, "Next Day")
                         Case "38", "87"
