@@ -455,7 +455,7 @@ Partial Public Class FormDropOff
 
     Private Sub btnNotes_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnNotes.Click
         'Open the note file and find the note for the highlighted package.
-        Dim ShellCount As Integer = 0
+        Dim NotepadProcessID As Integer = 0
         Dim PrevNumLockState = My.Computer.Keyboard.NumLock
         Dim path As String = IO.Path.Combine(POSSetup.Datapath, "ReceivingNotes.txt")
         Dim Weight As Single
@@ -467,8 +467,8 @@ Partial Public Class FormDropOff
             ' "**" in this cell marks a package that has a note. Only the first selected row is
             ' checked.
             If DataGridView1.Rows(i).Cells("colHasNote").Value = "**" Then
-                ShellCount = Shell("notepad " & path, vbNormalFocus)
-                AppActivate(ShellCount)
+                NotepadProcessID = Shell("notepad " & path, vbNormalFocus)
+                AppActivate(NotepadProcessID)
                 trackNo = DataGridView1.Rows(i).Cells("colTrackNo").Value
                 ' Ctrl+F, the tracking number, then Enter and Esc run Notepad's Find and close the
                 ' dialog, leaving the cursor on the note.
@@ -478,8 +478,8 @@ Partial Public Class FormDropOff
             End If
         Else
             If txtTrackingNum.Text <> "" Then
-                ShellCount = Shell("notepad " & path, vbNormalFocus)
-                AppActivate(ShellCount)
+                NotepadProcessID = Shell("notepad " & path, vbNormalFocus)
+                AppActivate(NotepadProcessID)
                 My.Computer.Keyboard.SendKeys(vbCr)
                 My.Computer.Keyboard.SendKeys("{LEFT}")
                 My.Computer.Keyboard.SendKeys(Date.Now.ToShortDateString)
@@ -493,8 +493,8 @@ Partial Public Class FormDropOff
                 ' keystroke replaces it.
                 My.Computer.Keyboard.SendKeys("+{LEFT 23}")
             Else
-                ShellCount = Shell("notepad " & path, vbNormalFocus)
-                AppActivate(ShellCount)
+                NotepadProcessID = Shell("notepad " & path, vbNormalFocus)
+                AppActivate(NotepadProcessID)
                 My.Computer.Keyboard.SendKeys(vbCr)
                 My.Computer.Keyboard.SendKeys("{LEFT}")
                 My.Computer.Keyboard.SendKeys(Date.Now.ToShortDateString)
@@ -505,7 +505,7 @@ Partial Public Class FormDropOff
         End If
         ' SendKeys can toggle NumLock, so it is toggled back when it differs from the state before
         ' Notepad was opened.
-        If ShellCount <> 0 And PrevNumLockState <> My.Computer.Keyboard.NumLock Then
+        If NotepadProcessID <> 0 And PrevNumLockState <> My.Computer.Keyboard.NumLock Then
             My.Computer.Keyboard.SendKeys("{NUMLOCK}")
         End If
     End Sub
@@ -552,15 +552,15 @@ Partial Public Class FormDropOff
 
                 ' The pickup person is chosen from the first selected row's customer, even when
                 ' several rows are selected.
-                Dim anotherForm As New FormGetPickupPerson(pkg.CustomerID)
-                anotherForm.ShowDialog()
-                If anotherForm.DialogResult = Windows.Forms.DialogResult.OK Then
+                Dim pickupDialog As New FormGetPickupPerson(pkg.CustomerID)
+                pickupDialog.ShowDialog()
+                If pickupDialog.DialogResult = Windows.Forms.DialogResult.OK Then
                     'Remember this for when we print the receipt.
                     For Each dgRow In DataGridView1.SelectedRows
                         pkg.ID = dgRow.Cells("colPackageID").Value
                         pkg.PickedUp = True
-                        pkg.DatePickedUp = anotherForm.PickUpDate
-                        pkg.PickedUpBy = anotherForm.PickerUpper
+                        pkg.DatePickedUp = pickupDialog.PickUpDate
+                        pkg.PickedUpBy = pickupDialog.PickerUpper
                         packageError = pkg.Update()
                         ' A row whose update fails stays in the grid and is left off the receipt.
                         If packageError = "" Then
@@ -592,7 +592,7 @@ Partial Public Class FormDropOff
                     Next
                     'Only print a receipt if picking up packages for a customer.
                     If trackingNums.Count > 0 Then
-                        PrintReceiptString(trackingNums, customerNames, anotherForm.PickerUpper, anotherForm.PickUpDate, cashOnDelivery, mailboxes)
+                        PrintReceiptString(trackingNums, customerNames, pickupDialog.PickerUpper, pickupDialog.PickUpDate, cashOnDelivery, mailboxes)
                     End If
                 End If
             Else

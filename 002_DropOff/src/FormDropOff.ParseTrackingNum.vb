@@ -31,7 +31,7 @@ Partial Public Class FormDropOff
         Dim shipperIdBeg As Int16
         Dim tnEnd As Int16
 
-        Dim ignoreThirteen As Object
+        Dim isPurolator As Object
 
         Dim trackNum As String
         ' Computed from the scanned text before any branch trims it. For a 32-character scan,
@@ -40,7 +40,7 @@ Partial Public Class FormDropOff
         tnEnd = CShort(txtTrackingNum.Text.Length - 4)
 
         trackNum = txtTrackingNum.Text
-        ignoreThirteen = False
+        isPurolator = False
         Try
             ' Exit Sub here runs before anything on the form changes.
             If trackNum.Length = 0 Then Exit Sub
@@ -158,7 +158,7 @@ Partial Public Class FormDropOff
                 ' A non-digit in chars 24-29 makes CDbl throw, and the Catch below reports it. No
                 ' carrier is selected in that case.
                 If trackNum.Substring(23, 11) = "00000000000" Then
-                    ignoreThirteen = True
+                    isPurolator = True
                 End If
                 If (CDbl(trackNum.Substring(24, 1)) = 0 Or CDbl(trackNum.Substring(24, 1)) = 1) AndAlso _
                    (CDbl(trackNum.Substring(25, 2)) = 0 Or CDbl(trackNum.Substring(25, 2)) = 25 Or _
@@ -168,10 +168,10 @@ Partial Public Class FormDropOff
                    (CDbl(trackNum.Substring(29, 1)) = 0 Or CDbl(trackNum.Substring(29, 1)) = 1 Or CDbl(trackNum.Substring(29, 1)) = 2 Or _
                     CDbl(trackNum.Substring(29, 1)) = 3 Or CDbl(trackNum.Substring(29, 1)) = 4 Or CDbl(trackNum.Substring(29, 1)) = 5 Or _
                     CDbl(trackNum.Substring(29, 1)) = 6) Then
-                    ignoreThirteen = True
+                    isPurolator = True
                 End If
 
-                If ignoreThirteen = True Then
+                If isPurolator = True Then
                     ' With char 9 = "9", char 10 gives the length of the kept number, which starts
                     ' at char 11. For example, "3" keeps chars 11-21 (11 characters). Digits other
                     ' than 1-5 leave the text unchanged.
@@ -200,13 +200,13 @@ Partial Public Class FormDropOff
 
                     CheckRadioButton(gbCarrier, "Puro lator")
 
-                    ' ignoreThirteen is always True inside this block, so only char 24 decides.
+                    ' isPurolator is always True inside this block, so only char 24 decides.
                     ' Any other value leaves the service unselected.
-                    If ((ignoreThirteen = True) And (CDbl(trackNum.Substring(24, 1)) = 0)) Then
+                    If ((isPurolator = True) And (CDbl(trackNum.Substring(24, 1)) = 0)) Then
                         CheckRadioButton(gbService, "Ground")
                     End If
 
-                ElseIf ignoreThirteen = False Then 'FedEx
+                ElseIf isPurolator = False Then 'FedEx
                     txtShipperNum.Text = trackNum.Substring(9, 10)
                     trackCode = trackNum.Substring(20, 2)
                     If trackNum.StartsWith("1") Then

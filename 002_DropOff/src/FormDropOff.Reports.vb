@@ -65,13 +65,13 @@ Partial Public Class FormDropOff
                                             Package.ID = CType(dgvr.Cells("colPackageID").Value, Integer)
                                             Package.ReportedToCarrier = True
                                             Package.DateReported = currenttime
-                                            Dim error1 As String = Package.Update
+                                            Dim errMsg As String = Package.Update
                                             ' An empty string from Update means the row was saved.
                                             ' The grid checkbox is set only in that case.
-                                            If error1 = "" Then
+                                            If errMsg = "" Then
                                                 dgvr.Cells("colReportedToCarrier").Value = True
                                             Else
-                                                BasePOSForm.POSMessageBox("Unable to update package - " & error1, "Unable to update package")
+                                                BasePOSForm.POSMessageBox("Unable to update package - " & errMsg, "Unable to update package")
                                             End If
                                         End If
                                     Next

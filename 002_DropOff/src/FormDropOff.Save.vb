@@ -375,7 +375,7 @@ Partial Public Class FormDropOff
         Dim status As String
         Dim message As String = Nothing
         Dim retVal As Int32
-        Dim msg As String = Nothing
+        Dim subject As String = Nothing
         Dim custInfo As List(Of POS.DBField) = New List(Of POS.DBField)
         status = ""
 
@@ -389,13 +389,13 @@ Partial Public Class FormDropOff
 
             'Build the subject line
             If carrierName <> "Other" Then
-                msg = carrierName & " Package received at " & POSSetup.StoreAddr.name
+                subject = carrierName & " Package received at " & POSSetup.StoreAddr.name
             Else
-                msg = "Package received at " & POSSetup.StoreAddr.name
+                subject = "Package received at " & POSSetup.StoreAddr.name
             End If
 
             'Call it!
-            retVal = POSStuff.SendMAPIMail(msg, message, customer.FullName, _MailBoxEmailAddress, "")
+            retVal = POSStuff.SendMAPIMail(subject, message, customer.FullName, _MailBoxEmailAddress, "")
 
             ' 0 means success. -1 gets a readable reason. 26 leaves status empty, so no message is
             ' shown. Any other code is shown as a number.

@@ -228,9 +228,9 @@ Partial Public Class FormDropOff
     End Sub
 
     Private Sub SetupToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SetupToolStripMenuItem.Click
-        Dim c As New FormDropoffSetup
-        c.ShowDialog()
-        c.Dispose()
+        Dim setupForm As New FormDropoffSetup
+        setupForm.ShowDialog()
+        setupForm.Dispose()
         ' The setup is reread after the dialog closes, so changes made there take effect without
         ' reopening the form.
         setup.Fill()
@@ -554,13 +554,13 @@ Partial Public Class FormDropOff
             Me.gbCarrier.Visible = False
             Me.SuspendLayout()
             Dim buttonCount As Short = 0
-            Dim vertical As Short = 12
-            Dim horizontal As Short = 21
+            Dim buttonLeft As Short = 12
+            Dim buttonTop As Short = 21
             Dim spaceBetween As Short = 4
             Dim buttonSize As New Size(60, 55)
             ' Point takes X first, so every button sits at X = 12 and they stack downward from Y =
             ' 21.
-            Dim buttonLocation As New Point(vertical, horizontal)
+            Dim buttonLocation As New Point(buttonLeft, buttonTop)
             For Each c As Carrier In _carrierServices
                 ' FDG is skipped and does not count toward the five-button limit.
                 If c.Name = "FDG" Then
@@ -584,7 +584,7 @@ Partial Public Class FormDropOff
                 rb.Size = buttonSize
                 rb.Text = c.Name
                 ' Only Y advances. The X of every button is always 12.
-                buttonLocation = New Point(vertical, rb.Location.Y + rb.Size.Height + spaceBetween)
+                buttonLocation = New Point(buttonLeft, rb.Location.Y + rb.Size.Height + spaceBetween)
                 ' All buttons share gbCarrier as their container, so checking one automatically
                 ' unchecks the others.
                 AddHandler rb.CheckedChanged, AddressOf CarrierCheckedChanged
@@ -615,11 +615,11 @@ Partial Public Class FormDropOff
                 Me.gbService.Controls(oldIndex).Dispose()
             Next
             Me.gbService.Controls.Clear()
-            Dim vertical As Short = 12
-            Dim horizontal As Short = 21
+            Dim buttonLeft As Short = 12
+            Dim buttonTop As Short = 21
             Dim spaceBetween As Short = 4
             Dim buttonSize As New Size(60, 55)
-            Dim buttonLocation As New Point(vertical, horizontal)
+            Dim buttonLocation As New Point(buttonLeft, buttonTop)
             Dim c As Carrier = Nothing
             Dim i As Short = 0
             ' If no carrier matches the button text, c is Nothing, and reading c.Services throws
@@ -640,7 +640,7 @@ Partial Public Class FormDropOff
                 rb.Location = buttonLocation
                 rb.Size = buttonSize
                 rb.Text = s.ButtonName
-                buttonLocation = New Point(vertical, rb.Location.Y + rb.Size.Height + spaceBetween)
+                buttonLocation = New Point(buttonLeft, rb.Location.Y + rb.Size.Height + spaceBetween)
                 Me.gbService.Controls.Add(rb)
                 rb.BringToFront()
                 AddHandler rb.CheckedChanged, AddressOf ServiceCheckedChanged
