@@ -22,14 +22,14 @@ Public Class DropOffCom
 
     Public Function Launch(ByVal CurrentCustomer As Integer) As Integer
         Try
-            Dim t As New FormDropOff
-            t.CurrentCustomer = CurrentCustomer
-            t.ShowDialog()
+            Dim dropOffForm As New FormDropOff
+            dropOffForm.CurrentCustomer = CurrentCustomer
+            dropOffForm.ShowDialog()
             ' Reads the customer back after the dialog closes, so any choice made on the form is
             ' what gets returned.
-            Dim CustomerNumber As Integer = t.CurrentCustomer
-            t.Close()
-            t.Dispose()
+            Dim CustomerNumber As Integer = dropOffForm.CurrentCustomer
+            dropOffForm.Close()
+            dropOffForm.Dispose()
 
             Return CustomerNumber
         Catch ex As Exception
@@ -40,9 +40,9 @@ Public Class DropOffCom
 
     Public Function LaunchSetup() As Short
         Try
-            Dim t As New FormDropoffSetup
-            t.ShowDialog()
-            t.Dispose()
+            Dim setupForm As New FormDropoffSetup
+            setupForm.ShowDialog()
+            setupForm.Dispose()
             Return 0
         Catch ex As Exception
             MsgBox(ex.Message)
@@ -53,7 +53,7 @@ Public Class DropOffCom
         Dim Carrier As New Carrier
         Dim Services As New Service
         Dim DropOffPkg As New DropOffPackage
-        Dim ReceiveDropOff As New ReceivingPackage
+        Dim ReceivingPkg As New ReceivingPackage
         Dim DropOffRcvSetup As New DropOffReceivingSetup
         Try
             Dim cmd As Odbc.OdbcCommand
@@ -68,16 +68,16 @@ Public Class DropOffCom
                 cmd.Connection.Open()
                 LastVerified = cmd.ExecuteScalar
                 cmd.Connection.Close()
-            Catch oedb As Odbc.OdbcException
+            Catch odbcEx As Odbc.OdbcException
                 ' A missing table is created on the spot and treated like an empty one. Any other
                 ' ODBC error stops with -2.
-                If oedb.Message.ToLower.Contains("cannot find the input table or query 'verificationtbl'") Then
+                If odbcEx.Message.ToLower.Contains("cannot find the input table or query 'verificationtbl'") Then
                     cmd.CommandText = "CREATE TABLE VerificationTbl (VerifiedDate DATETIME)"
                     cmd.ExecuteNonQuery()
                     cmd.Connection.Close()
                     LastVerified = #11/19/1963#
                 Else
-                    ReSource.Communication.ErrorHandler.ShowError(oedb, Reflection.MethodBase.GetCurrentMethod())
+                    ReSource.Communication.ErrorHandler.ShowError(odbcEx, Reflection.MethodBase.GetCurrentMethod())
                     cmd.Connection.Close()
                     cmd.Dispose()
                     Return -2
@@ -99,7 +99,7 @@ Public Class DropOffCom
                 If Carrier.VerifyTable = -1 Then Return -4
                 If Services.VerifyTable = -1 Then Return -5
                 If DropOffPkg.VerifyTable = -1 Then Return -6
-                If ReceiveDropOff.VerifyTable = -1 Then Return -7
+                If ReceivingPkg.VerifyTable = -1 Then Return -7
                 If DropOffRcvSetup.VerifyTable = -1 Then Return -8
 
                 cmd.Connection.Open()
