@@ -97,10 +97,10 @@ Public Class FormDropoffSetup : Inherits BaseForms.BaseSaveCancel
     Protected detailBindingSource As BindingSource = New BindingSource()
     Protected detailTable As DataTable
     Protected Function GetDataSet() As DataSet
-        Dim boxString As StringBuilder
+        Dim carrierIDs As StringBuilder
 
         Dim ds As DataSet = New DataSet()
-        boxString = New StringBuilder
+        carrierIDs = New StringBuilder
         Try
             Dim carrierInfo As Carrier = New Carrier
             Dim serviceInfo As Service = New Service
@@ -114,12 +114,12 @@ Public Class FormDropoffSetup : Inherits BaseForms.BaseSaveCancel
             masterDataAdapter = New Odbc.OdbcDataAdapter(cmdText, cn)
             masterDataAdapter.Fill(dtMaster)
             For Each dr As DataRow In dtMaster.Rows
-                boxString.Append(dr.Item("ID").ToString & ",")
+                carrierIDs.Append(dr.Item("ID").ToString & ",")
             Next
             ' With no carrier rows the list is just NULL, which matches no service.
-            If boxString.Length = 0 Then boxString.Append("NULL,")
-            boxString.Remove(boxString.Length - 1, 1)
-            cmdText = "SELECT ID, CarrierID, ServiceClassName, Overweight,  Compensation, OverweightCompensation FROM " & serviceInfo.TableName & " WHERE CarrierID IN (" & boxString.ToString & ")"
+            If carrierIDs.Length = 0 Then carrierIDs.Append("NULL,")
+            carrierIDs.Remove(carrierIDs.Length - 1, 1)
+            cmdText = "SELECT ID, CarrierID, ServiceClassName, Overweight,  Compensation, OverweightCompensation FROM " & serviceInfo.TableName & " WHERE CarrierID IN (" & carrierIDs.ToString & ")"
             detailDataAdapter = New Odbc.OdbcDataAdapter(cmdText, cn)
             detailDataAdapter.Fill(dtDetail)
             ds.Tables.Add(dtMaster)
@@ -279,8 +279,8 @@ Public Class FormDropoffSetup : Inherits BaseForms.BaseSaveCancel
 
     Private Sub btnSetUpReceivedMessage_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnSetUpReceivedMessage.Click
         Try
-            Dim setup As New FormReceivingMessageSetup()
-            setup.ShowDialog()
+            Dim messageSetup As New FormReceivingMessageSetup()
+            messageSetup.ShowDialog()
             Me.setup.Fill()
         Catch ex As Exception
             ErrorHandler.ShowError(ex, MethodInfo.GetCurrentMethod)
