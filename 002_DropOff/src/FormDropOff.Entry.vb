@@ -61,7 +61,7 @@ Partial Public Class FormDropOff
 
         Dim rdr As SafeDataReader = Nothing
         Dim i As Int32 = 0
-        Dim x, curX, curY As Int32
+        Dim curRow, curX, curY As Int32
         Dim custID As Int32
         Dim filter As String = ""
         Dim pkg As DropOffReceivingPackage
@@ -75,7 +75,7 @@ Partial Public Class FormDropOff
             ' Make sure we're setup to update a dropoff or receiving
             If Not DataGridView1.Columns.Contains("colHasNote") Or Not (radDropOff.Checked Or radReceiving.Checked) Then Exit Sub
             ' Save the current location in DGV1
-            GetCurrentDGVLocation(DataGridView1, curX, curY, x)
+            GetCurrentDGVLocation(DataGridView1, curX, curY, curRow)
             ' Clear the DGV
             DataGridView1.Rows.Clear()
             ' Figure out which database object to use - either drop offs or receiving
@@ -202,7 +202,7 @@ Partial Public Class FormDropOff
                 Me.ToolTip1.SetToolTip(btnDelete, "")
                 Me.ToolTip1.SetToolTip(btnPickup, "Mark this package as picked up by the customer.")
             End If
-            Me.ResetDGVLocation(DataGridView1, curX, curY, x)
+            Me.ResetDGVLocation(DataGridView1, curX, curY, curRow)
         Catch ex As Exception
             ErrorHandler.ShowError(ex, MethodBase.GetCurrentMethod)
         Finally
