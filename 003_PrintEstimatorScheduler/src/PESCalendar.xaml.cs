@@ -182,12 +182,12 @@ namespace PrintEstimatorScheduler {
     private void LB_MouseMove( object sender, System.Windows.Input.MouseEventArgs e ) {
       Point curP = e.GetPosition( null );
       if( e.LeftButton == System.Windows.Input.MouseButtonState.Pressed ) {
-        ListBoxItem lbi = FindAnchestor<ListBoxItem>( (DependencyObject)e.OriginalSource );
+        ListBoxItem lbi = FindAncestor<ListBoxItem>( (DependencyObject)e.OriginalSource );
         if( lbi != null ) {
-          _Source = FindAnchestor<ListBox>( (DependencyObject)e.OriginalSource );
-          Schedule obj = lbi.Content as Schedule;
-          if( obj != null ) {
-            System.Windows.DataObject dragData = new System.Windows.DataObject( "ScheduleFormat", obj );
+          _Source = FindAncestor<ListBox>( (DependencyObject)e.OriginalSource );
+          Schedule Item = lbi.Content as Schedule;
+          if( Item != null ) {
+            System.Windows.DataObject dragData = new System.Windows.DataObject( "ScheduleFormat", Item );
             DragDrop.DoDragDrop( lbi, dragData, DragDropEffects.Move );
           }
         }
@@ -207,17 +207,17 @@ namespace PrintEstimatorScheduler {
       // _Source is set when the drag starts, so dropping onto the same list is a no-op and saves
       // nothing.
       if( e.Data.GetDataPresent( "ScheduleFormat" ) && _Source != target ) {
-        Schedule obj = e.Data.GetData( "ScheduleFormat" ) as Schedule;
+        Schedule Item = e.Data.GetData( "ScheduleFormat" ) as Schedule;
         if( target != StatusList ) {
           // Each day ListBox carries its date in Tag; dropping onto StatusList instead clears the
           // date with DateTime.MinValue, meaning unscheduled.
-          obj.StartDate = (DateTime)target.Tag;
-          ManageNotes( obj );
+          Item.StartDate = (DateTime)target.Tag;
+          ManageNotes( Item );
         } else {
-          obj.StartDate = DateTime.MinValue;
+          Item.StartDate = DateTime.MinValue;
           ManageNotes( null );
         }
-        obj.SaveChanges( ScheduleDB );
+        Item.SaveChanges( ScheduleDB );
         // Reload, redraw and repopulate in this order: the status list is built from
         // ScheduleItems, which the reload replaces.
         PullExistingJobs();
@@ -345,21 +345,17 @@ namespace PrintEstimatorScheduler {
     }
 
     protected DateTime CalculateDateRangeStart() {
-      DateTime StartDate = DateTime.MinValue;
-      DateTime Test = FocusDate.SelectedDate != null ? FocusDate.SelectedDate.Value.Date : DateTime.Today;
+      DateTime Day = FocusDate.SelectedDate != null ? FocusDate.SelectedDate.Value.Date : DateTime.Today;
       // Index 0 is Week; any other selection is Month and starts from the first of the month
       // before backing up to StartDay.
       if( NumRows.SelectedIndex != 0 ) {
-        Test = new DateTime( Test.Year, Test.Month, 1 );
+        Day = new DateTime( Day.Year, Day.Month, 1 );
       }
       // Walks back at most six days to the configured first day of the week.
-      while( Test.DayOfWeek != this.StartDay ) { Test = Test.AddDays( -1 ); }
-      StartDate = Test;
-      return StartDate; 
+      while( Day.DayOfWeek != this.StartDay ) { Day = Day.AddDays( -1 ); }
+      return Day;
     }
     protected DateTime CalculateDateRangeStop() {
-      DateTime StopDate = DateTime.MinValue;
-
       DayOfWeek lastDayOfWeek = DayOfWeek.Saturday;
       // The day before StartDay ends the week; with StartDay Monday (1) it is Sunday (0), and
       // Sunday wraps to Saturday.
@@ -367,14 +363,13 @@ namespace PrintEstimatorScheduler {
 	      lastDayOfWeek = (DayOfWeek)(((int)this.StartDay) - 1);
       }
 
-      DateTime Test = FocusDate.SelectedDate != null ? FocusDate.SelectedDate.Value.Date : DateTime.Today;
+      DateTime Day = FocusDate.SelectedDate != null ? FocusDate.SelectedDate.Value.Date : DateTime.Today;
       if( NumRows.SelectedIndex != 0 ) {
         // Month view stops at the end of the week holding the month's last day.
-        Test = new DateTime( Test.Year, Test.Month, 1 ).AddMonths( 1 ).AddDays(-1);
+        Day = new DateTime( Day.Year, Day.Month, 1 ).AddMonths( 1 ).AddDays(-1);
       }
-      while( Test.DayOfWeek != lastDayOfWeek ) { Test = Test.AddDays( 1 ); }
-      StopDate = Test;
-      return StopDate;
+      while( Day.DayOfWeek != lastDayOfWeek ) { Day = Day.AddDays( 1 ); }
+      return Day;
     }
 
     public void LayoutBoxes() {
@@ -452,8 +447,8 @@ namespace PrintEstimatorScheduler {
       // SortedList rejects duplicate keys, so items that SortScheduledItems orders as equal would
       // throw here.
       SortedList<Schedule, bool> SortedScheduleItems = new SortedList<Schedule, bool>( new SortScheduledItems() );
-      foreach( Schedule obj in ScheduleItems ) {
-        SortedScheduleItems.Add( obj, true );
+      foreach( Schedule item in ScheduleItems ) {
+        SortedScheduleItems.Add( item, true );
       }
       {
         ListBoxItem lbi = null;
@@ -561,17 +556,17 @@ namespace PrintEstimatorScheduler {
       }
     }
 
-    protected int WeeksInMonth( DateTime Input ) {
+    protected int WeeksInMonth( DateTime Date ) {
       int Days;
-      DateTime start = new DateTime( Input.Year, Input.Month, 1 );
+      DateTime start = new DateTime( Date.Year, Date.Month, 1 );
       DateTime next = start.AddMonths( 1 );
       DateTime latest = next.AddDays( -1 );
 
       Days = latest.Day;
-      DayOfWeek Start = new DateTime( Input.Year, Input.Month, 1 ).DayOfWeek;
+      DayOfWeek FirstWeekday = new DateTime( Date.Year, Date.Month, 1 ).DayOfWeek;
       // Leading days before the 1st are counted; a 31-day month starting Saturday with Sunday
       // first gives 31 + 6 = 37, so 6 weeks.
-      Days += ( (int)Start - (int)this.StartDay + 7 ) % 7;
+      Days += ( (int)FirstWeekday - (int)this.StartDay + 7 ) % 7;
       return (int)Math.Ceiling( ( Days ) / 7d );
     }
     protected Grid ItemGrid() {
@@ -590,7 +585,7 @@ namespace PrintEstimatorScheduler {
       return Retval;
     }
 
-    private static T FindAnchestor<T>( DependencyObject current )
+    private static T FindAncestor<T>( DependencyObject current )
       where T: DependencyObject {
       do {
         if( current is T ) {
