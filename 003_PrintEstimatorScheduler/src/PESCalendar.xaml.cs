@@ -340,8 +340,8 @@ namespace PrintEstimatorScheduler {
       }
     }
     protected void CharCountUpdate() {
-      // 250 matches the MaxLength of the Notes box, so a 40-character note shows "210 Left".
-      CharCount.Content = ( 250 - Notes.Text.Length ).ToString() + " Left";
+      // With the Notes box's MaxLength of 250, a 40-character note shows "210 Left".
+      CharCount.Content = ( Notes.MaxLength - Notes.Text.Length ).ToString() + " Left";
     }
 
     protected DateTime CalculateDateRangeStart() {
@@ -458,8 +458,8 @@ namespace PrintEstimatorScheduler {
             lbi.Content = item;
             lbi.Tag = item.ScreenOrder;
             lbi.ToolTip = item.TaskIndex.ToString() + ": " + item.HumanText;
-            if( Options.ContainsKey( "Color|" + item.Status ) ) {
-              lbi.Background = Options["Color|" + item.Status].ValueToBrush();
+            if( Options.ContainsKey( PESOptions.COLOROPTIONPREFIX + item.Status ) ) {
+              lbi.Background = Options[PESOptions.COLOROPTIONPREFIX + item.Status].ValueToBrush();
             }
             DateBoxes[item.StartDate].Items.Add( lbi );
           }
@@ -470,13 +470,13 @@ namespace PrintEstimatorScheduler {
       Schedule SI = null;
       ManagedSelect Work = new ManagedSelect( "Schedules" );
       Work.Where = "TaskIndex = @TaskIndex";
-      Work["TaskIndex"] = Input.TaskIndex as object;
+      Work["TaskIndex"] = Input.TaskIndex;
       if( ShowExtra.IsChecked != null ) {
         if( ShowExtra.IsChecked.Value == true ) {
           // Other jobs are limited to the visible range, with the dates written into the filter as
           // #yyyy-MM-dd hh:mm:ss# literals; this job's items are always loaded.
           Work.Where += string.Format( " OR (TaskOrigin = @TaskOrigin AND StartDate >= #{0} 00:00:00# AND StartDate <= #{1} 23:59:59#)", this.CalculateDateRangeStart().ToString( "yyyy-MM-dd" ), this.CalculateDateRangeStop().ToString( "yyyy-MM-dd" ) );
-          Work["TaskOrigin"] = "Job2" as object;
+          Work["TaskOrigin"] = "Job2";
         }
       }
       this.ScheduleItems.Clear();
@@ -548,8 +548,8 @@ namespace PrintEstimatorScheduler {
         if( item.TaskIndex == Input.TaskIndex ) {
           Row = new ListBoxItem();
           Row.Content = item;
-          if( Options.ContainsKey( "Color|" + item.Status ) ) {
-            Row.Background = Options["Color|" + item.Status].ValueToBrush();
+          if( Options.ContainsKey( PESOptions.COLOROPTIONPREFIX + item.Status ) ) {
+            Row.Background = Options[PESOptions.COLOROPTIONPREFIX + item.Status].ValueToBrush();
           }
           this.StatusList.Items.Add( Row );
         }
