@@ -33,7 +33,7 @@ namespace PrintEstimatorScheduler
 
         #endregion
 
-        #region Color Into One Stock
+        #region Color Picking
 
         protected ScheduleOption _ActiveColorFor;
 
@@ -126,7 +126,7 @@ namespace PrintEstimatorScheduler
             Ready = true;
         }
 
-        private void TempLabel_MouseUp(object sender, MouseButtonEventArgs e)
+        private void ColorLabel_MouseUp(object sender, MouseButtonEventArgs e)
         {
             // Each status label carries its colour option in Tag; later picks write to that
             // option.
@@ -150,10 +150,10 @@ namespace PrintEstimatorScheduler
         {
             int MousePosX;
             int MousePosY;
-            Point NotUsedPoint = Mouse.GetPosition(ColorPicker);
+            Point MousePoint = Mouse.GetPosition(ColorPicker);
 
             // Positions are truncated to whole pixels before the bounds check.
-            MousePosX = (int)NotUsedPoint.X;
+            MousePosX = (int)MousePoint.X;
             MousePosY = (int)Mouse.GetPosition(ColorPicker).Y;
 
             // A click outside the image is ignored, since a 1x1 crop there would fail.
@@ -165,13 +165,13 @@ namespace PrintEstimatorScheduler
                 return;
             }
 
-            CroppedBitmap MyImage = new CroppedBitmap((ColorPicker.Source as BitmapSource), new Int32Rect(MousePosX, MousePosY, 1, 1));
+            CroppedBitmap Pixel = new CroppedBitmap((ColorPicker.Source as BitmapSource), new Int32Rect(MousePosX, MousePosY, 1, 1));
 
             byte[] ColorBytes = new byte[4];
 
             // One pixel, four bytes, stride 4; the colour is built from bytes 2, 1, 0 as red,
             // green, blue, assuming BGRA pixel order.
-            MyImage.CopyPixels(ColorBytes, 4, 0);
+            Pixel.CopyPixels(ColorBytes, 4, 0);
 
             Color PickedColor = Color.FromRgb(ColorBytes[2], ColorBytes[1], ColorBytes[0]);
 
@@ -237,7 +237,7 @@ namespace PrintEstimatorScheduler
 
                 NewLabel = new Label();
                 NewLabel.Content = Status;
-                NewLabel.MouseUp += new MouseButtonEventHandler(TempLabel_MouseUp);
+                NewLabel.MouseUp += new MouseButtonEventHandler(ColorLabel_MouseUp);
                 NewLabel.Tag = Options[COLOROPTIONPREFIX + Status];
                 NewLabel.Background = Options[COLOROPTIONPREFIX + Status].ValueToBrush();
                 NewLabel.Padding = new Thickness(3);
@@ -256,7 +256,7 @@ namespace PrintEstimatorScheduler
 
             NewLabel = new Label();
             NewLabel.Content = "Project End";
-            NewLabel.MouseUp += new MouseButtonEventHandler(TempLabel_MouseUp);
+            NewLabel.MouseUp += new MouseButtonEventHandler(ColorLabel_MouseUp);
             NewLabel.Tag = Options[COLOROPTIONPREFIX];
             NewLabel.Background = Options[COLOROPTIONPREFIX].ValueToBrush();
 
