@@ -224,15 +224,15 @@ namespace PrintEstimatorScheduler.Data
 
         public override string ToString()
         {
-            string P = Status;
+            string Text = Status;
             // An empty Status is shown as "Project End". A trailing " *" marks a schedule that has
             // a start date.
-            if (P == "") P = "Project End";
-            if (StartDate != DateTime.MinValue) P += " *";
+            if (Text == "") Text = "Project End";
+            if (StartDate != DateTime.MinValue) Text += " *";
             // Schedules belonging to another task than the current input are shown prefixed with
             // their TaskIndex, e.g. "[7: Proof *]".
-            if (ScheduleWrapper.Current.Input.TaskIndex != TaskIndex) P = string.Format("[{0}: {1}]", TaskIndex, P);
-            return P;
+            if (ScheduleWrapper.Current.Input.TaskIndex != TaskIndex) Text = string.Format("[{0}: {1}]", TaskIndex, Text);
+            return Text;
         }
 
         /// <summary>
