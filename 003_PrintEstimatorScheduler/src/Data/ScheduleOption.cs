@@ -180,8 +180,7 @@ namespace PrintEstimatorScheduler.Data
             System.Windows.Media.Color FoundResult = System.Windows.Media.Colors.White;
             try
             {
-                System.Windows.Media.Color OutResult = (System.Windows.Media.Color)System.Windows.Media.ColorConverter.ConvertFromString(OptionValue);
-                FoundResult = OutResult;
+                FoundResult = (System.Windows.Media.Color)System.Windows.Media.ColorConverter.ConvertFromString(OptionValue);
             }
             catch
             {
@@ -203,8 +202,7 @@ namespace PrintEstimatorScheduler.Data
             {
                 // Case-insensitive names such as "monday". Numeric text also parses, and any other
                 // failure yields Sunday.
-                DayOfWeek OutResult = (DayOfWeek)Enum.Parse(typeof(DayOfWeek), OptionValue, true);
-                FoundResult = OutResult;
+                FoundResult = (DayOfWeek)Enum.Parse(typeof(DayOfWeek), OptionValue, true);
             }
             catch
             {
