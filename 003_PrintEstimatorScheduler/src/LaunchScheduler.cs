@@ -21,9 +21,9 @@ namespace PrintEstimatorScheduler {
       try {
         this.RegisterDynamicDLLLocation("EmbeddedDLLs");
         Data.SchedulerInput SI = Data.SchedulerInput.FromString(InputXML);
-        ScheduleWrapper RET = new ScheduleWrapper(SI);
-        RET.ShowDialog();
-        return RET.Return.ToString();
+        ScheduleWrapper Wrapper = new ScheduleWrapper(SI);
+        Wrapper.ShowDialog();
+        return Wrapper.Return.ToString();
       } catch (Exception ex) {
         return "<Error>" + ex.ToString() + "</Error>";
       }
